@@ -176,9 +176,8 @@ Public Class twStringCrypto
                 ReDim bytes(iLength - 1)
                 msStream.Read(bytes, 0, iLength)
 
-                For i As Int32 = 0 To iLength - 1
-                    sResult = sResult & CChar(Chr(bytes(i)))
-                Next
+                ' EncryptString wrote the text as UTF-8.
+                sResult = Encoding.UTF8.GetString(bytes, 0, iLength)
 
                 Return sResult
             Finally
