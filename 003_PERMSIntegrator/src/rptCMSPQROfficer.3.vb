@@ -3,12 +3,6 @@ Imports DataDynamics.ActiveReports.Document
 Partial Public Class rptCMSPQROfficer
     Inherits DataDynamics.ActiveReports.ActiveReport
 
-    Private Property txtASI_PSSI As DataDynamics.ActiveReports.TextBox
-    Private Property txtASI_ASSI As DataDynamics.ActiveReports.TextBox
-    Private Property txtASI_SSSI As DataDynamics.ActiveReports.TextBox
-    Private Property txtPSSI As DataDynamics.ActiveReports.TextBox
-    Private Property txtSSSI As DataDynamics.ActiveReports.TextBox
-    Private Property txtASSI As DataDynamics.ActiveReports.TextBox
 
 
 
