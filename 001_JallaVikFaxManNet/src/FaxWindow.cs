@@ -43,9 +43,10 @@ internal class FaxWindow : NativeWindow, IDisposable {
 	if(_hwnd == 0) {
 	    // Create the window
 	    CreateParams p = new CreateParams();
-	    // Only the minimized style is set, so the window has no caption, parent or size and is
-	    // never shown.
+	    // Only the minimized style and an empty caption are set, so the window has no parent or
+	    // size and is never shown.
 	    p.Style = WS_MINIMIZE;
+	    p.Caption = "";
 
 	    CreateHandle(p);
 	}
@@ -81,8 +82,8 @@ internal class FaxWindow : NativeWindow, IDisposable {
     public void Dispose() {
 	// Check for a window
 	if(_hwnd != 0) {
-	    // Destroy the handle
-	    DestroyHandle();
+	    // Destroy the handle; Mono's X11 driver takes it for a control's and throws: there let it go
+	    try { DestroyHandle(); } catch(InvalidCastException) { ReleaseHandle(); }
 	    // Disassociate
 	    _hwnd = 0;
 	}
