@@ -23,6 +23,7 @@ Namespace Infragistics.Win.UltraWinEditors
         Private mnAutoCompleteMode As AutoCompleteMode
         Private miDropDownWidth As Integer
         Private mbFilling As Boolean
+        Private msSelectedText As String = ""
 
         Public Property AutoSuggestFilterMode As AutoSuggestFilterMode
         Public Property LimitToList As Boolean
@@ -66,6 +67,14 @@ Namespace Infragistics.Win.UltraWinEditors
                 msValueMember = If(value, "")
                 FillItems()
             End Set
+        End Property
+
+        ''' <summary>The selected part of the edit box's text; a picked entry's text is selected whole.</summary>
+        Public Shadows ReadOnly Property SelectedText As String
+            Get
+                If ContainsFocus Then Return MyBase.SelectedText
+                Return msSelectedText
+            End Get
         End Property
 
         ''' <summary>The selected entry, or Nothing.</summary>
@@ -163,7 +172,11 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
-            If Not mbFilling AndAlso SelectedIndex >= 0 Then RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+            If SelectedIndex >= 0 Then
+                SelectAll()
+                msSelectedText = Text
+                If Not mbFilling Then RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+            End If
         End Sub
 
         Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
@@ -176,6 +189,12 @@ Namespace Infragistics.Win.UltraWinEditors
                 End If
             End If
             MyBase.OnValidating(e)
+        End Sub
+
+        ''' <summary>Keeps the selected text when the focus leaves, as the edit box shows it.</summary>
+        Protected Overrides Sub OnLostFocus(ByVal e As EventArgs)
+            msSelectedText = MyBase.SelectedText
+            MyBase.OnLostFocus(e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

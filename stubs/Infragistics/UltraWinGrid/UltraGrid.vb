@@ -126,7 +126,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private moLayout As UltraGridLayout
         Private moDataSource As Object
         Private moRows As New Dictionary(Of Object, UltraGridRow)
-        Private mbBinding As Boolean
+        ' While set, selection changes raise no AfterSelectChange (binding, sorting, deleting).
+        Private mbQuiet As Boolean
         Private mbApplying As Boolean
 
         Public Property UseFlatMode As DefaultableBoolean
@@ -187,7 +188,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Binds the grid anew to DataSource.</summary>
         Public Sub DataBind()
-            mbBinding = True
+            mbQuiet = True
             Try
                 MyBase.DataSource = Nothing
                 Columns.Clear()
@@ -205,7 +206,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 End If
                 ApplyLayout()
             Finally
-                mbBinding = False
+                mbQuiet = False
             End Try
         End Sub
 
@@ -255,9 +256,24 @@ Namespace Infragistics.Win.UltraWinGrid
                     For Each oCol As UltraGridColumn In oBand.Columns
                         ApplyColumn(oCol, bAutoFit, bSort)
                     Next
-                    ' Display order by VisiblePosition, set from the first place on.
+                    ' The DataGridView's columns stand in the order of VisiblePosition.
+                    Dim aOrder As New List(Of DataGridViewColumn)
                     For Each oCol As UltraGridColumn In oBand.OrderedColumns
-                        If oCol.GridColumn IsNot Nothing Then oCol.GridColumn.DisplayIndex = oCol.Header.VisiblePosition
+                        aOrder.Add(oCol.GridColumn)
+                    Next
+                    For iIndex As Integer = 0 To aOrder.Count - 1
+                        If Columns(iIndex) IsNot aOrder(iIndex) Then
+                            Dim bQuiet As Boolean = mbQuiet
+                            mbQuiet = True
+                            Try
+                                Columns.Clear()
+                                Columns.AddRange(aOrder.ToArray())
+                                ClearSelection()
+                            Finally
+                                mbQuiet = bQuiet
+                            End Try
+                            Exit For
+                        End If
                     Next
                 End If
             Finally
@@ -334,13 +350,16 @@ Namespace Infragistics.Win.UltraWinGrid
             Return oRow.Cells(oCol.Key)
         End Function
 
-        ''' <summary>The text a cell shows: Format applies; a DateTime column shows text dates as dates.</summary>
+        ''' <summary>
+        ''' The text a cell shows: Format applies; dates without a time of day, and any date in a
+        ''' DateTime column (text too), show as short dates.
+        ''' </summary>
         Friend Shared Function FormatValue(ByVal oCol As UltraGridColumn, ByVal oValue As Object) As String
             If oValue Is Nothing OrElse IsDBNull(oValue) Then Return ""
             Dim dDate As Date
             If oCol.Style = ColumnStyle.DateTime AndAlso TypeOf oValue Is String AndAlso Date.TryParse(CStr(oValue), dDate) Then oValue = dDate
             If oCol.Format <> "" AndAlso TypeOf oValue Is IFormattable Then Return DirectCast(oValue, IFormattable).ToString(oCol.Format, Nothing)
-            If oCol.Style = ColumnStyle.DateTime AndAlso TypeOf oValue Is Date Then Return CDate(oValue).ToShortDateString()
+            If TypeOf oValue Is Date AndAlso (oCol.Style = ColumnStyle.DateTime OrElse CDate(oValue).TimeOfDay = TimeSpan.Zero) Then Return CDate(oValue).ToShortDateString()
             Return Convert.ToString(oValue)
         End Function
 
@@ -350,7 +369,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 e.Value = FormatValue(oCell.Column, e.Value)
                 e.FormattingApplied = True
                 Dim oOver As UltraGridOverride = moLayout.Override
-                If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex Then
+                If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso oCell.Column.Style <> ColumnStyle.Button Then
                     Dim oApp As Appearance = If(CurrentCell.ColumnIndex = e.ColumnIndex AndAlso Not oOver.ActiveCellAppearance.BackColor.IsEmpty, oOver.ActiveCellAppearance, oOver.ActiveRowAppearance)
                     If Not oApp.BackColor.IsEmpty Then e.CellStyle.BackColor = oApp.BackColor
                     If Not oApp.ForeColor.IsEmpty Then e.CellStyle.ForeColor = oApp.ForeColor
@@ -385,12 +404,40 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
             MyBase.OnSelectionChanged(e)
-            If Not mbBinding Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
+            If Not mbQuiet Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
+        End Sub
+
+        ''' <summary>The DataGridView binds again when its window is made; the rows stay unselected.</summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            Dim bQuiet As Boolean = mbQuiet
+            mbQuiet = True
+            Try
+                MyBase.OnHandleCreated(e)
+                ClearSelection()
+            Finally
+                mbQuiet = bQuiet
+            End Try
         End Sub
 
         Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
             Invalidate()
+        End Sub
+
+        ''' <summary>Sorting by a column keeps the same rows selected.</summary>
+        Public Overrides Sub Sort(ByVal dataGridViewColumn As DataGridViewColumn, ByVal direction As ListSortDirection)
+            Dim lRows As List(Of UltraGridRow) = Selected.Rows
+            mbQuiet = True
+            Try
+                MyBase.Sort(dataGridViewColumn, direction)
+                ClearSelection()
+                For Each oRow As UltraGridRow In lRows
+                    Dim oGridRow As DataGridViewRow = FindGridRow(oRow)
+                    If oGridRow IsNot Nothing Then oGridRow.Selected = True
+                Next
+            Finally
+                mbQuiet = False
+            End Try
         End Sub
 
         ''' <summary>Delete removes the selected rows, between BeforeRowsDeleted and AfterRowsDeleted.</summary>
@@ -399,10 +446,17 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim lRows As List(Of UltraGridRow) = Selected.Rows
                 If lRows.Count > 0 Then
                     RaiseEvent BeforeRowsDeleted(Me, New BeforeRowsDeletedEventArgs(lRows.ToArray()))
-                    For Each oRow As UltraGridRow In lRows
-                        oRow.Delete(DirectCast(MyBase.DataSource, IList))
-                    Next
+                    mbQuiet = True
+                    Try
+                        For Each oRow As UltraGridRow In lRows
+                            oRow.Delete(DirectCast(MyBase.DataSource, IList))
+                        Next
+                        ClearSelection()
+                    Finally
+                        mbQuiet = False
+                    End Try
                     RaiseEvent AfterRowsDeleted(Me, EventArgs.Empty)
+                    RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
                     e.Handled = True
                     Exit Sub
                 End If
@@ -410,7 +464,7 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnKeyDown(e)
         End Sub
 
-        ''' <summary>Values the DataGridView cannot format show as text instead of a message box.</summary>
+        ''' <summary>A value the DataGridView cannot show raises no message box.</summary>
         Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
             e.ThrowException = False
             MyBase.OnDataError(False, e)

@@ -18,7 +18,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Property BorderStyle As UIElementBorderStyle
         Public Property CaptionVisible As DefaultableBoolean
-        Public Property GroupByBox As New GroupByBox()
+        Public ReadOnly Property GroupByBox As New GroupByBox()
         Public Property MaxColScrollRegions As Integer
         Public Property MaxRowScrollRegions As Integer
         Public Property ScrollBounds As ScrollBounds
