@@ -245,7 +245,7 @@ Public Class frmAFCOSOrdImp
 
             _ordToImportTable = Nothing
 
-            If Directory.Exists(txtPath.Text) Then
+            If System.IO.Directory.Exists(txtPath.Text) Then
                 ' xmlPath is assigned only when the folder exists. Otherwise File.Exists below
                 ' receives Nothing and returns False.
                 xmlPath = twGlobal.PERMSTempWorkingFolder & "\MOB\NGB_MOB.XML"
@@ -654,7 +654,7 @@ Public Class frmAFCOSOrdImp
     Private Sub PrepareToExport()
 
         Dim Impdir As String = GetValue(enConfigKey.XML_IMPORT_DIRECTORY, True)
-        If Not Directory.Exists(Impdir) Then
+        If Not System.IO.Directory.Exists(Impdir) Then
             NewErrorLog(New Exception("Invalid destination folder '" & Impdir & "'. You can enter the correct path through 'File->Configuration->System->PERMS XML Import Directory'."))
             Exit Sub
 

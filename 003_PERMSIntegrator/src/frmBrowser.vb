@@ -248,4 +248,26 @@ Public Class frmBrowser
             Throw oExcept
         End Try
     End Sub
+
+    ''' <summary>
+    ''' File > Export: prints the order shown to the export printer, with the printer settings of
+    ''' the export in place while it prints.
+    ''' </summary>
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            PrepareToPrint()
+            Try
+                PrintOrder(True)
+            Finally
+                PrintingComplete()
+                Me.Cursor = Cursors.Arrow
+            End Try
+        Catch oExcept As Exception
+            If oExcept.Source.Substring(0, 1) <> "*" Then
+                oExcept.Source = "*" & TypeName(Me) & ".mnuPrint_Click"
+            End If
+            HandleEx(oExcept, Erl)
+        End Try
+    End Sub
 End Class

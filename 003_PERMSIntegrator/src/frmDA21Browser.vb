@@ -115,6 +115,34 @@ Public Class frmDA21Browser
         End Try
     End Function
 
+    ''' <summary>
+    ''' File > Export: the DA 2-1 shown goes to PERMS as a batch (twDA21XMLExport) whose page,
+    ''' DA21_&lt;SSN&gt;.TIF in the PERMS folder, the export printer writes from the report shown.
+    ''' </summary>
+    Private Sub mnuPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim oPrintPage As New Printing.PageSettings
+        Dim sOldPrinter As String = oPrintPage.PrinterSettings.PrinterName
+
+        Try
+            Dim oDA21 As New twDA2_1
+            Dim oDA21XMLExport As New twDA21XMLExport
+            Dim sDir As String = GetValue(enConfigKey.XML_IMPORT_DIRECTORY, True).TrimEnd("\"c)
+
+            Me.Cursor = Cursors.WaitCursor
+            SetWindwsDefaultPrinter(GetExportPrinter())
+            PrintJobStarting(sDir & "\DA21_" & oDA21.GetDA21(oDA21ID).Rows(0)("SSN") & ".TIF")
+            oWebBrowser.ExecWB(SHDocVw.OLECMDID.OLECMDID_PRINT, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER)
+            WaitForPrintJobToComplete()
+            oDA21XMLExport.CreateSingleDocumentBatch(CStr(oDA21ID))
+        Catch ex As Exception
+            If ex.Source.Substring(0, 1) <> "*" Then ex.Source = "*" & TypeName(Me) & ".mnuPrint_Click"
+            HandleEx(ex, Erl)
+        Finally
+            SetWindwsDefaultPrinter(sOldPrinter)
+            Me.Cursor = Cursors.Arrow
+        End Try
+    End Sub
+
     Public Function PrintMultiple(ByVal filename As String) As Boolean
         Try
 

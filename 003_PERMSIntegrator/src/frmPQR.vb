@@ -425,6 +425,70 @@ Partial Public Class frmPQR
     End Sub
 
     ''' <summary>
+    ''' Exports the selected soldiers' reports to PERMS as one batch, each report printed to a TIFF
+    ''' through the export printer.
+    ''' </summary>
+    Private Sub ExportOrders()
+        Dim eType As frmReportViewer.ReportTypeEnum = frmReportViewer.ReportTypeEnum.PQREnlisted
+        Dim iIndex As Integer = 1
+        Dim iCount As Integer = grdPQR.Selected.Rows.Count
+
+        If chkPQROfficer.Checked Then eType = frmReportViewer.ReportTypeEnum.PQROfficer
+        mctlProgress = Nothing
+        Me.Cursor = Cursors.WaitCursor
+
+        sBatchName = BatchName("PQR", "")
+        frmBatchName.ShowDialog()
+        frmBatchName.Close()
+        _PERMSInterface.StartNewExport(sBatchName, twGlobal.MyDocumentsExportTempFolder(), GetValue(enConfigKey.XML_IMPORT_DIRECTORY, True), Environment.UserName, GetValue(enConfigKey.LICENSEE_STATE, False))
+
+        For Each oRow As UltraGridRow In grdPQR.Selected.Rows
+            Progress("Converting Reports to TIFF [" & iIndex & " of " & iCount & "]...", "Converting Report for " & oRow.Cells("Name").Text & "...", iIndex, iCount)
+            ExportReport(_PERMSInterface, eType, oRow.Cells("SSN").Value.ToString)
+            If gTerminateApp Then Exit For
+            iIndex += 1
+        Next
+        _PERMSInterface.CompleteBatch()
+
+        Me.Controls.Remove(mctlProgress)
+        mctlProgress = Nothing
+        Me.Cursor = Cursors.Arrow
+        sBatchName = ""
+    End Sub
+
+    ''' <summary>
+    ''' Runs the report of one soldier, prints it to a TIFF in the working folder through the export
+    ''' printer and adds it to the export started on oPERMSInterface.
+    ''' </summary>
+    Friend Shared Sub ExportReport(ByVal oPERMSInterface As PERMSInterface, ByVal eType As frmReportViewer.ReportTypeEnum, ByVal sSSN As String)
+        Dim objCMS As New twCMS
+        Dim objdtReport As DataTable
+        Dim sActiveReport As DataDynamics.ActiveReports.ActiveReport
+        Dim sDocType As String
+        Dim sTIFDocName As String = "PQR_" & DateTime.Now.ToString("MMddyyyyhhmmssfff") & ".tif"
+
+        If eType = frmReportViewer.ReportTypeEnum.PQROfficer Then
+            objdtReport = objCMS.GetPQROfficer(sSSN)
+            sActiveReport = New rptCMSPQROfficer
+            sDocType = GetValue(enConfigKey.PQROFFICER_DOCTYPE, False)
+        Else
+            objdtReport = objCMS.GetPQREnlisted(sSSN)
+            sActiveReport = New rptCMSPQREnlisted
+            sDocType = GetValue(enConfigKey.PQRENLISTED_DOCTYPE, False)
+        End If
+        sActiveReport.DataSource = objdtReport
+        sActiveReport.DataMember = "sidstrSSN"
+        sActiveReport.Run()
+
+        PrintJobStarting(sTIFDocName)
+        sActiveReport.Document.Print(GetExportPrinter())
+        WaitForPrintJobToComplete()
+
+        ' Name and effective date sit where the SSN list lookups read them.
+        oPERMSInterface.AddDocument(sDocType, objdtReport.Rows(0)(0).ToString, sSSN, objdtReport.Rows(0)(26).ToString, sTIFDocName)
+    End Sub
+
+    ''' <summary>
     ''' Progress events raised by the interface during export are routed to the on-form panel.
     ''' </summary>
     Private Sub _PERMSInterface_Progress(ByVal sAction As String, ByVal sMessage As String, ByVal iCurrentCount As Integer, ByVal iTotalCount As Integer) Handles _PERMSInterface.Progress

@@ -144,6 +144,8 @@ Public Class twAFCOSOrdersSynch
                 modGeneral.sBatchName = modGeneral.BatchName("AFCOS", "")
                 _PERMSInterface.StartNewExport(modGeneral.sBatchName, selTableExportTempFolderDirectory, importDirectory, Environment.UserName, modConfig.GetValue(modConfig.enConfigKey.LICENSEE_STATE, False))
                 Dim img As twImgx = New twImgx
+                ' As on the import screen: PrintingComplete below restores what this saved.
+                frmx.PrepareToPrint()
                 Dim i As Integer = 1 'Batch ID
                 Dim sSSN As String = String.Empty
                 Dim sSID As String = String.Empty

@@ -37,7 +37,7 @@ Public Class twConfigHelper
         node = GetAppSettingNode(settingName, True)
 
         'IF ENCRYPTING, ENCRYPT THE VALUE
-        If encrypt Then value = twStringCrypto.EncryptString(value)
+        If encrypt Then value = twStringCrypto.EncryptString(msIV, msKey, value)
 
         'SET THE VALUE IN THE CONFIG/PROFILE FILE AND SAVE
         node.Attributes("value").Value = value
@@ -103,7 +103,7 @@ Public Class twConfigHelper
         If node Is Nothing Then Return ""
         Dim value As String
         If encrypt Then
-            value = twStringCrypto.DecryptString(node.Attributes("value").Value)
+            value = twStringCrypto.DecryptString(msIV, msKey, node.Attributes("value").Value)
         Else
             value = node.Attributes("value").Value
         End If

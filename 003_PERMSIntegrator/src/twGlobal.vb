@@ -5,6 +5,9 @@ Public Class twGlobal
 
     Public Shared ReadOnly Property PERMSTempWorkingFolder() As String
         Get
+            ' Off Windows there is no drive C: the folder lies in the user's documents, as the name
+            ' MyDocumentsExportTempFolder tells.
+            If IO.Path.DirectorySeparatorChar = "/"c Then Return Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\PERMS Integrator\Exports"
             Return "C:\PERMS Integrator\Exports"
         End Get
     End Property
@@ -14,22 +17,22 @@ Public Class twGlobal
     ''' </summary>
     Public Shared Function MyDocumentsExportTempFolder() As String
         Try
-            If Not Directory.Exists(PERMSTempWorkingFolder) Then
-                Directory.CreateDirectory(PERMSTempWorkingFolder)
+            If Not System.IO.Directory.Exists(PERMSTempWorkingFolder) Then
+                System.IO.Directory.CreateDirectory(PERMSTempWorkingFolder)
             End If
-            If Not Directory.Exists(PERMSTempWorkingFolder & "\MOB") Then
-                Directory.CreateDirectory(PERMSTempWorkingFolder & "\MOB")
+            If Not System.IO.Directory.Exists(PERMSTempWorkingFolder & "\MOB") Then
+                System.IO.Directory.CreateDirectory(PERMSTempWorkingFolder & "\MOB")
             End If
-            If Not Directory.Exists(PERMSTempWorkingFolder & "\RPAM") Then
-                Directory.CreateDirectory(PERMSTempWorkingFolder & "\RPAM")
+            If Not System.IO.Directory.Exists(PERMSTempWorkingFolder & "\RPAM") Then
+                System.IO.Directory.CreateDirectory(PERMSTempWorkingFolder & "\RPAM")
             End If
-            If Not Directory.Exists(PERMSTempWorkingFolder & "\PQ") Then
-                Directory.CreateDirectory(PERMSTempWorkingFolder & "\PQ")
+            If Not System.IO.Directory.Exists(PERMSTempWorkingFolder & "\PQ") Then
+                System.IO.Directory.CreateDirectory(PERMSTempWorkingFolder & "\PQ")
             End If
             If Not File.Exists(PERMSTempWorkingFolder & "\PERMSIntegrator.txt") Then
                 File.Create(PERMSTempWorkingFolder & "\PERMSIntegrator.txt")
             End If
-            If Directory.Exists(PERMSTempWorkingFolder) Then
+            If System.IO.Directory.Exists(PERMSTempWorkingFolder) Then
                 Return PERMSTempWorkingFolder
 
             End If

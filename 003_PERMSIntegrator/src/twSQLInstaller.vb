@@ -27,7 +27,7 @@ Public Class twSQLInstaller
       moConnection = oConnection
 
       ' Check if path actually exists:
-      If Not Directory.Exists(msPathToSQLFiles) Then
+      If Not System.IO.Directory.Exists(msPathToSQLFiles) Then
          Throw New Exception("Directory [" & msPathToSQLFiles & "] does not exist!")
       End If
 

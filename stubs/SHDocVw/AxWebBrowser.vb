@@ -87,9 +87,8 @@ Namespace AxSHDocVw
         ''' OLECMDID_PRINT prints the page's text to the default printer, after the print dialog
         ''' when asked to prompt (Cancel prints nothing).
         ''' </summary>
-        Public Sub ExecWB(ByVal cmdID As SHDocVw.OLECMDID, ByVal cmdexecopt As SHDocVw.OLECMDEXECOPT, Optional ByRef pvaIn As Object = Nothing, Optional ByRef pvaOut As Object = Nothing)
+        Public Sub ExecWB(ByVal cmdID As SHDocVw.OLECMDID, ByVal cmdexecopt As SHDocVw.OLECMDEXECOPT)
             Dim sPrinter As String = ""
-            If cmdID <> SHDocVw.OLECMDID.OLECMDID_PRINT Then Throw New NotSupportedException("ExecWB " & cmdID.ToString)
             If cmdexecopt = SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_PROMPTUSER Then
                 Using oDialog As New PrintDialog
                     oDialog.UseEXDialog = True
