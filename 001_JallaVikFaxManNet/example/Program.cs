@@ -7,7 +7,7 @@ namespace FaxManExample
 {
 	/// <summary>
 	/// Example caller of FaxMan: converts the text file given on the command line into a fax file,
-	/// sends it and prints what FaxMan tells.
+	/// sends it, receives it through the fax engine's inbox folder and prints what FaxMan tells.
 	/// </summary>
 	class Program
 	{
@@ -15,6 +15,7 @@ namespace FaxManExample
 		private static ManualResetEvent modemsDetected = new ManualResetEvent(false);
 		private static ManualResetEvent configChanged = new ManualResetEvent(false);
 		private static CountdownEvent finished = new CountdownEvent(2);
+		private static ManualResetEvent received = new ManualResetEvent(false);
 		#endregion
 
 		static int Main(string[] args)
@@ -31,7 +32,7 @@ namespace FaxManExample
 				fm.FaxStatus += delegate(object s, FaxEventArgs e) { Print("FaxStatus", e.Fax); };
 				fm.FaxComplete += delegate(object s, FaxEventArgs e) { Print("FaxComplete", e.Fax); finished.Signal(); };
 				fm.FaxFailed += delegate(object s, FaxEventArgs e) { Print("FaxFailed", e.Fax); if(e.Fax.Status != "Cancelled") finished.Signal(); };
-				fm.FaxReceived += delegate(object s, FaxEventArgs e) { Print("FaxReceived", e.Fax); };
+				fm.FaxReceived += delegate(object s, FaxEventArgs e) { Console.WriteLine("event FaxReceived: fax {0} on port {1}, {2}", e.Fax.FaxId, e.Fax.Port, e.Fax.Status); received.Set(); };
 				fm.ModemDetectCompleted += delegate(object s) { Console.WriteLine("event ModemDetectCompleted"); modemsDetected.Set(); };
 				fm.ServerConfigChanged += delegate(object s, ServerConfigEventArgs e) { Console.WriteLine("event ServerConfigChanged from {0} to {1}", e.From, e.To); configChanged.Set(); };
 
@@ -62,6 +63,17 @@ namespace FaxManExample
 				PrintLog("Pending log", fm.PendingLog);
 				PrintLog("Completed log", fm.CompletedLog);
 				PrintLog("Failed log", fm.FailedLog);
+
+				// the fax engine receives the fax files put into its inbox folder
+				string inbox = Environment.GetEnvironmentVariable("FAXMAN_INBOX") ?? Path.Combine(Path.GetTempPath(), "FaxManInbox");
+				Directory.CreateDirectory(inbox);
+				File.Move(faxFile, Path.Combine(inbox, "FaxManExample.ffc"));
+				Console.WriteLine("{0} put into the inbox {1}", faxFile, inbox);
+				received.WaitOne(10000);
+				Log receivedLog = fm.ReceivedLog;
+				Console.WriteLine("Received log: {0} fax(es)", receivedLog.Count);
+				foreach(Fax fx in receivedLog)
+					Console.WriteLine("  fax {0}: {1} page(s), port {2}, {3}, file {4}", fx.FaxId, fx.Pages, fx.Port, fx.Status, fx.FaxFile);
 
 				Fax found = fm.FindFax(sent);
 				Console.WriteLine("FindFax({0}): {1} {2}, {3}", sent, found.Number, found.Log, found.Status);

@@ -413,6 +413,9 @@ namespace JallaVik.FaxManNet
 
 			if(faxSink != null)
 				faxSink.Dispose();
+
+			if(Disposed != null)
+				EventsHelper.Fire(Disposed, this, EventArgs.Empty);
 		}
 
 		#endregion

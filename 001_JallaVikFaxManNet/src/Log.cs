@@ -35,7 +35,7 @@ using System.ComponentModel;
 	    base.RemoveAt(index);
 
 	    // Broadcast the event
-	    ListChangedEventArgs ev = new ListChangedEventArgs(ListChangedType.ItemDeleted, 0, index);
+	    ListChangedEventArgs ev = new ListChangedEventArgs(ListChangedType.ItemDeleted, index);
 	    // The event is raised after the item is gone, so handlers see the shortened list and index
 	    // names where the item used to be.
 	    OnListChanged(ev);
@@ -57,8 +57,7 @@ using System.ComponentModel;
 	public bool AllowNew { get { return false; } }
 
 	/// <summary>
-	/// Sorting and reversing raise no ListChanged event; the prepared reset event is never raised
-	/// here.
+	/// Sorts the list, then raises the reset event so that bound controls show the new order.
 	/// </summary>
 	public void ApplySort(PropertyDescriptor property, ListSortDirection direction) {
 	    isSorted = true;
@@ -74,6 +73,7 @@ using System.ComponentModel;
 		// order.
 		Reverse();
 	    }
+	    OnListChanged(resetEvent);
 	}
 
 	public PropertyDescriptor SortProperty {

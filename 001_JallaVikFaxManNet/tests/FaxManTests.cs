@@ -121,19 +121,60 @@ namespace JallaVik.FaxManNet.Tests
 		}
 
 		[Fact]
-		public void LogSortsThroughIBindingListBothWays()
+		public void LogSortsThroughIBindingListBothWaysAndTellsBoundControls()
 		{
 			int first = Send("555-FAIL"), second = Send("555-FAIL");
 			Until(() => Told(second).Contains("Failed"));
 			IBindingList log = fm.FailedLog;
+			List<ListChangedEventArgs> changes = new List<ListChangedEventArgs>();
+			log.ListChanged += delegate(object s, ListChangedEventArgs e) { changes.Add(e); };
 			PropertyDescriptor faxId = TypeDescriptor.GetProperties(typeof(Fax))["FaxId"];
 			log.ApplySort(faxId, ListSortDirection.Descending);
 			int[] ids = log.Cast<Fax>().Select(f => f.FaxId).ToArray();
 			Assert.Equal(ids.OrderByDescending(i => i), ids);
 			Assert.Contains(first, ids);
+			Assert.Equal(ListChangedType.Reset, Assert.Single(changes).ListChangedType);
 			log.ApplySort(faxId, ListSortDirection.Ascending);
 			ids = log.Cast<Fax>().Select(f => f.FaxId).ToArray();
 			Assert.Equal(ids.OrderBy(i => i), ids);
+			log.RemoveAt(1);
+			Assert.Equal(ListChangedType.ItemDeleted, changes[2].ListChangedType);
+			Assert.Equal(1, changes[2].NewIndex);
+		}
+
+		[Fact]
+		public void FaxFilePutInTheInboxIsReceivedAndStandsInReceivedLog()
+		{
+			string inbox = Path.Combine(Path.GetTempPath(), "FaxManTests-" + Guid.NewGuid().ToString("N"));
+			Fax received = null;
+			fm.FaxReceived += delegate(object s, FaxEventArgs e) { received = e.Fax; };
+			Directory.CreateDirectory(inbox);
+			Environment.SetEnvironmentVariable("FAXMAN_INBOX", inbox);
+			try
+			{
+				File.Move(faxFile, Path.Combine(inbox, "in.ffc"));
+				Until(() => received != null);
+				Fax fx = Find(fm.ReceivedLog, received.FaxId);
+				Assert.Equal(FaxLog.Received, fx.Log);
+				Assert.Equal(1, fx.Pages);
+				Assert.True(fx.Port > 0);
+				Assert.True(File.Exists(fx.FaxFile));
+				Assert.Empty(Directory.GetFiles(inbox));
+			}
+			finally
+			{
+				Environment.SetEnvironmentVariable("FAXMAN_INBOX", null);
+				Directory.Delete(inbox, true);
+			}
+		}
+
+		[Fact]
+		public void DisposeRaisesDisposed()
+		{
+			bool disposed = false;
+			fm.Disposed += delegate { disposed = true; };
+			fm.Dispose();
+			Assert.True(disposed);
 		}
 
 		#endregion

@@ -1,14 +1,15 @@
 Public Class frmRunSQLScripts
     Private WithEvents moSQLInstaller As twSQLInstaller
 
-    Function UpdateDatabase(ByRef oSQLInstaller As twSQLInstaller)
+    Function UpdateDatabase(ByRef oSQLInstaller As twSQLInstaller) As Boolean
         Me.Show()
 
         moSQLInstaller = oSQLInstaller
 
         If moSQLInstaller.RequiresUpdate() Then
-            moSQLInstaller.RunScripts()
+            Return moSQLInstaller.RunScripts()
         End If
+        Return True
     End Function
 
     Private Sub moSQLInstaller_ErrorMessage(sMessage As String) Handles moSQLInstaller.ErrorMessage

@@ -7,7 +7,8 @@ Imports System.Data.OleDb
 ''' The database step of the setup, run by the setup's installer host with the parameters ConnectionString (the
 ''' PERMSIntegrator database, "initial catalog" naming it), SQLFolder and DBUpdatesFile (the update scripts) and
 ''' ConfigFile (the program's config file). Creates the database when it is missing, runs the update scripts while
-''' frmRunSQLScripts shows their progress, then asks for the XML import folder with frmExportFolderPath.
+''' frmRunSQLScripts shows their progress, then asks for the XML import folder with frmExportFolderPath. Throws an
+''' InstallException when a script fails or the folder is not saved.
 ''' </summary>
 <RunInstaller(True)>
 Public Class twSetupInstaller
@@ -20,6 +21,7 @@ Public Class twSetupInstaller
         Dim oSQLInstaller As twSQLInstaller
         Dim frmScripts As frmRunSQLScripts
         Dim frmFolder As frmExportFolderPath
+        Dim bUpdated As Boolean
 
         MyBase.Install(stateSaver)
         Try
@@ -40,13 +42,18 @@ Public Class twSetupInstaller
             End If
 
             frmScripts = New frmRunSQLScripts
-            frmScripts.UpdateDatabase(oSQLInstaller)
+            bUpdated = frmScripts.UpdateDatabase(oSQLInstaller)
             frmScripts.Close()
+            If Not bUpdated Then
+                Throw New InstallException("The database update scripts failed.")
+            End If
 
             frmFolder = New frmExportFolderPath
             frmFolder.ConnectionString = sConnection
             frmFolder.xmlPath = Context.Parameters("ConfigFile")
-            frmFolder.ShowDialog()
+            If frmFolder.ShowDialog() <> DialogResult.OK Then
+                Throw New InstallException("The XML import folder was not saved.")
+            End If
         Catch ex As Exception
             If ex.Source.Substring(0, 1) <> "*" Then
                 ex.Source = "*" & TypeName(Me) & ".Install"

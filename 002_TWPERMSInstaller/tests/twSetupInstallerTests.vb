@@ -42,6 +42,35 @@ Public Class twSetupInstallerTests
         Assert.Equal(sImports, oConfig.SelectSingleNode("/configuration/appSettings/add[@key='XMLImportDirectory']/@value").Value)
     End Sub
 
+    <Fact>
+    Public Sub InstallWithAFailingScriptThrowsAndKeepsTheLevelTheEarlierScriptsReached()
+        Dim oInstaller As New twSetupInstaller
+        Dim oTimer As New Timer With {.Interval = 100}
+        Dim bFolderAsked As Boolean
+
+        oInstaller.Context = New InstallContext()
+        oInstaller.Context.Parameters("ConnectionString") = moServer.ConnectionString("PERMSIntegrator")
+        oInstaller.Context.Parameters("SQLFolder") = ScratchServer.SQLFolder
+        oInstaller.Context.Parameters("DBUpdatesFile") = "DBUpdatesFailing.xml"
+
+        ' The user closes the script's error message; the folder dialog must not come.
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) Not TypeOf f Is frmRunSQLScripts).ToList()
+                                        bFolderAsked = bFolderAsked OrElse TypeOf oForm Is frmExportFolderPath
+                                        oForm.Close()
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Dim oError As Exception = Record.Exception(Sub() oInstaller.Install(New Hashtable))
+        oTimer.Dispose()
+        Assert.IsType(Of InstallException)(oError)
+        Assert.False(bFolderAsked)
+
+        ' Levels 1 to 3 ran; 4 failed in its second batch and was rolled back.
+        Assert.Equal({"1", "2", "3"}, moServer.Values("PERMSIntegrator", "SELECT LevelID FROM DBLevel ORDER BY LevelID"))
+        Assert.Equal({"C:"}, moServer.Values("PERMSIntegrator", "SELECT Value FROM EnvironmentSettings WHERE Name = 'XMLImportDirectory'"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         moServer.Dispose()
     End Sub

@@ -2,7 +2,9 @@
 // be had here. A managed in-process server written from the calls of FaxMan.cs and Modem.cs: it
 // keeps the send queue and the five logs in memory, gives fax ids, sends each fax over one of two
 // simulated modems a page at a time (Pending -> Sending -> Complete, or Failed for a number the
-// modems can't dial), and tells every registered FaxCore.FaxEventSink of each change.
+// modems can't dial), receives the fax files put into the inbox folder (the phone line: the
+// environment variable FAXMAN_INBOX, else FaxManInbox in the temp folder) into the Received log,
+// and tells every registered FaxCore.FaxEventSink of each change.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -378,7 +380,8 @@ namespace JallaVik.FaxManNet
 
 		/// <summary>
 		/// One step of the send queue: each fax being sent sends a page, or completes after its
-		/// last; then each free modem set to send dials the next pending fax.
+		/// last; then each free modem set to receive takes a fax file come into the inbox; then
+		/// each free modem set to send dials the next pending fax.
 		/// </summary>
 		private static void Step(object state)
 		{
@@ -402,6 +405,13 @@ namespace JallaVik.FaxManNet
 					busy.Add(fax.Port);
 					Post(FAXSENDMSG, ToBytes(fax));
 				}
+				string inbox = Environment.GetEnvironmentVariable("FAXMAN_INBOX") ?? Path.Combine(Path.GetTempPath(), "FaxManInbox");
+				foreach(string file in Directory.Exists(inbox) ? Directory.GetFiles(inbox) : new string[0])
+				{
+					int m = Array.FindIndex(modems, delegate(FaxDevice d) { return (d.Flags & PortFlags.RECEIVE) != 0 && !busy.Contains(d.Port); });
+					if(m < 0) break;
+					if(Receive(file, modems[m].Port)) busy.Add(modems[m].Port);
+				}
 				for(int i = 0; i < records.Count; i++)
 				{
 					SendFax fax = records[i];
@@ -420,6 +430,35 @@ namespace JallaVik.FaxManNet
 					SetLog(i, FaxLog.Sending, "Dialing " + fax.Number);
 				}
 			}
+		}
+
+		/// <summary>
+		/// Receives a fax file of the inbox on the port: the file moves into the inbox's folder
+		/// Received and a fax record of the Received log names it. A file that can't (yet) be read
+		/// as a fax file stays for a later step.
+		/// </summary>
+		private static bool Receive(string file, int port)
+		{
+			SendFax fax = new SendFax();
+			try
+			{
+				fax.Pages = FaxFile.CountPages(file);
+				if(fax.Pages <= 0) return false;
+				fax.FaxFile = Path.Combine(Path.Combine(Path.GetDirectoryName(file), "Received"), DateTime.Now.ToString("yyyyMMddHHmmssfff-") + Path.GetFileName(file));
+				Directory.CreateDirectory(Path.GetDirectoryName(fax.FaxFile));
+				File.Move(file, fax.FaxFile);
+			}
+			catch(Exception)
+			{
+				return false;
+			}
+			fax.FaxId = nextFaxId++;
+			fax.Log = FaxLog.Received;
+			fax.Port = port;
+			fax.Status = string.Format("Received {0} page(s)", fax.Pages);
+			records.Add(fax);
+			Post(FAXLOGADD, ToBytes(fax));
+			return true;
 		}
 
 		/// <summary>
