@@ -49,6 +49,19 @@ Public Class frmBatchesLog
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Arrow
         End Try
     End Sub
+    Private Sub cmdClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClear.Click
+        Try
+            txtBatchName.Text = ""
+            dtStartCreated.Checked = False
+            dtEndCreated.Checked = False
+        Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
+            If ex.Source.Substring(0, 1) <> "*" Then 'Keeps track of Source
+                ex.Source = "*" & TypeName(Me) & ".cmdClear_Click"
+            End If
+            modGeneral.HandleEx(ex, Erl())
+        End Try
+    End Sub
     Public Sub RefreshGrid(ByVal sWhereClause As String)
         Try
             LoadGrid(sWhereClause)

@@ -130,6 +130,7 @@ Public Class frmExportLog
                 With oSearchEng
 
                     .AddName(Me.txtSoldierName.Text)
+                    .AddSSN(Replace(Trim(Me.txtSoldierSSN.Text), "-", ""))
                     .AddUserName(Me.Cbo_Operator.Value)
                     .AddEffectiveRange(Me.CheckDate(Me.dtStartRange), Me.CheckDate(Me.dtEndRange))
                     .AddDateExportRange(Me.CheckDate(Me.ExportDate_start), Me.CheckDate(Me.ExportDate_end))

@@ -119,6 +119,7 @@ Public Class frmNewRPAM
                 .Columns("FileName").Hidden = True
                 .Columns("LAST_CLOSE_AYEDT").Hidden = True
                 .Columns("SOLDIEROID").Hidden = True
+                .Columns("REPORT_RUN_DT").Hidden = True
                 .Columns("EffectiveDate").Header.Caption = "Effective Date"
                 .Columns("EffectiveDate").Format = "yyyy-MM-dd"
                 .Columns("EffectiveDate").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DateTime
@@ -207,6 +208,7 @@ Public Class frmNewRPAM
         Try
             txtSoldierName.Text = ""
             txtUPC.Text = ""
+            txtSeqCode.Text = ""
             dtEndRange.Checked = False
             dtStartRange.Checked = False
 
@@ -424,7 +426,7 @@ Public Class frmNewRPAM
                     ' database only when missing. Empty content writes no file, so the row then
                     ' takes the Else branch below.
                     If IO.File.Exists(sXMLData) = False Then
-                        sReportContent = oTWRPAM.Get_Report_Content(CDate(oRow.Cells("EffectiveDate").Value), oRow.Cells("SOLDIEROID").Value.ToString, CDate(oRow.Cells("LAST_CLOSE_AYEDT").Value))
+                        sReportContent = oTWRPAM.Get_Report_Content(CDate(oRow.Cells("REPORT_RUN_DT").Value), oRow.Cells("SOLDIEROID").Value.ToString, CDate(oRow.Cells("LAST_CLOSE_AYEDT").Value))
                         oBufferEncoded = System.Text.Encoding.UTF8.GetBytes(sReportContent)
                         If Not oBufferEncoded Is Nothing AndAlso oBufferEncoded.Length > 0 Then
                             fWriter = IO.File.Create(sXMLData)
@@ -666,7 +668,7 @@ Public Class frmNewRPAM
             If IO.File.Exists(sTempFile) = False Then
 
                 Dim oTWRPAM As New twRPAM
-                Dim sReportContent As String = oTWRPAM.Get_Report_Content(CDate(Me.grdRPAMs.ActiveRow.Cells("EffectiveDate").Value), Me.grdRPAMs.ActiveRow.Cells("SOLDIEROID").Value.ToString, CDate(Me.grdRPAMs.ActiveRow.Cells("LAST_CLOSE_AYEDT").Value))
+                Dim sReportContent As String = oTWRPAM.Get_Report_Content(CDate(Me.grdRPAMs.ActiveRow.Cells("REPORT_RUN_DT").Value), Me.grdRPAMs.ActiveRow.Cells("SOLDIEROID").Value.ToString, CDate(Me.grdRPAMs.ActiveRow.Cells("LAST_CLOSE_AYEDT").Value))
                 oBufferEncoded = System.Text.Encoding.UTF8.GetBytes(sReportContent)
                 If Not oBufferEncoded Is Nothing AndAlso oBufferEncoded.Length > 0 Then
                     Try

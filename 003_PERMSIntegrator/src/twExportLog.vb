@@ -146,8 +146,8 @@ Public Class twExportLog
 				Next
 			End If
 			sSQL = "INSERT INTO [PERMSIntegrator].[dbo].[export_log](" & _
-			   " Doc_Type, Effective_Date, User_Name, Export_Date, Soldier_Name,AdditionalKey,TiffImageName,XMLBatchFileName,XMLIndexData) " & _
-				"VALUES('" & SqlLiteralText(Doc_type) & "'," & _
+			   " SSN, Doc_Type, Effective_Date, User_Name, Export_Date, Soldier_Name,AdditionalKey,TiffImageName,XMLBatchFileName,XMLIndexData) " & _
+				"VALUES('" & SqlLiteralText(sSSN) & "','" & SqlLiteralText(Doc_type) & "'," & _
 				IIf(IsNothing(Eff_Date), "NULL", "'" & Eff_Date & "'") & ",'" &
 				SqlLiteralText(sUserName) & "','" &
 				Export_Date & "','" &

@@ -46,6 +46,16 @@ Public Class twExportLogSearch
         End Try
     End Sub
 
+    Public Sub AddSSN(ByVal sSSN As String)
+        Try
+            ' Hyphens are removed, so "123-45-6789" is compared as "123456789".
+            If Len(Trim(sSSN)) > 0 Then AddClause("SSN = '" & SqlText(Replace(Trim(sSSN), "-", "")) & "'")
+        Catch ex As Exception
+            If ex.Source.Substring(0, 1) <> "*" Then ex.Source = "*" & TypeName(Me) & ".AddSSN"
+            Throw ex
+        End Try
+    End Sub
+
     Public Sub AdditionalKey(ByVal orderNum As String)
         Try
             ' Hyphens are stripped before comparing, so "12-345" is matched against the stored key

@@ -1013,7 +1013,7 @@ Public Class twRPAM
                 sExportLogSQLWhere = dEffectivedate.ToString("yyyyMMdd")
                 sSoldierName = dt.Rows(i)("Soldier").ToString.Replace("-", "").Trim
 
-                Dim foundRow As DataRow = dtExportLog.Select("Soldier_Name = '" + sSoldierName + "' AND Effective_Date = '" + sExportLogSQLWhere + "'", "Export_Date DESC").FirstOrDefault
+                Dim foundRow As DataRow = dtExportLog.Select("Soldier_Name = '" + sSoldierName.Replace("'", "''") + "' AND Effective_Date = '" + sExportLogSQLWhere + "'", "Export_Date DESC").FirstOrDefault
                 If foundRow IsNot Nothing Then
                     dt.Rows(i)("ExportDate") = Format(DateTime.Parse(foundRow(0)), "yyyy-MM-dd")
                     dt.Rows(i)("ExportTime") = Format(DateTime.Parse(foundRow(0)), "HH:mm:ss")

@@ -145,6 +145,23 @@ Public Class DatabaseTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RPAMFind_ListsASoldierWhoseNameHoldsAQuote_WithHisLastExport()
+        Using oServer As New ScratchServer
+            Dim sRCAS As String = "Provider=OraOLEDB.Oracle;Data Source=" & oServer.Server
+
+            ExecSQL(sRCAS, "INSERT INTO PER.PER_ORGANIZATION (UPC, UNIT_NAME, RPT_SEQ_CODE) VALUES ('W1AA01', 'HHC 1-111 IN', '0011')")
+            ExecSQL(sRCAS, "INSERT INTO PER.PER_SOLDIER (SOLDIER_ID, SOLDIER_NAME, SSN_SM, GR_ABBR_CD, UPC) VALUES ('S1', 'O''NEIL PAT', '123456789', 'SGT', 'W1AA01')")
+            ExecSQL(sRCAS, "INSERT INTO PER.RPAM_SOLDIER_REPORT (SOLDIER_ID, REPORT_RUN_DT, LAST_CLOSE_AYEDT, REASON) VALUES ('S1', to_date('2011-03-01', 'YYYY-MM-DD'), to_date('2011-02-28', 'YYYY-MM-DD'), 'Annual')")
+            Call New twExportLog().ExportLog_Insert("NGB 23", #3/1/2011#, "tester", #3/2/2011 2:05:00 PM#, "O'NEIL PAT", Nothing, Guid.Empty)
+            SetValue(enConfigKey.ORACLE_SERVER, oServer.Server)
+            SetValue(enConfigKey.EFFECTIVEDATEFORRPAMNGB23, "REPORT_RUN_DT")
+
+            Dim oRow As DataRow = New twRPAM().GetFiles().Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"O'NEIL PAT", "2011-03-02"}, {oRow("Soldier").ToString, oRow("ExportDate").ToString})
+        End Using
+    End Sub
+
     ''' <summary>
     ''' PQR's SSN list (SelectPQROfficer, SelectPQREnlisted after DECLARE @SSN): the columns it takes
     ''' by position.

@@ -25,6 +25,45 @@ Public Class ExportPrintingTests
         Assert.Equal(2, TiffPages(sTif))
     End Sub
 
+    ''' <summary>
+    ''' RPAM export from the screen with the AYE date as effective date: the report (found by its
+    ''' run date) is printed into the batch, and Export History finds its row by SSN.
+    ''' </summary>
+    <Fact>
+    Public Sub RPAMExportInAYEMode_PrintsTheReport_AndExportHistoryFindsItBySSN()
+        Using oServer As New ScratchServer
+            Dim sRCAS As String = "Provider=OraOLEDB.Oracle;Data Source=" & oServer.Server
+            Dim sPERMS As String = Path.Combine(oServer.Folder, "PERMS")
+            Dim oBatch As New Xml.XmlDocument
+
+            System.IO.Directory.CreateDirectory(sPERMS)
+            SetValue(enConfigKey.XML_IMPORT_DIRECTORY, sPERMS, True)
+            SetValue(enConfigKey.ORACLE_SERVER, oServer.Server)
+            SetValue(enConfigKey.EFFECTIVEDATEFORRPAMNGB23, "LAST_CLOSE_AYEDT")
+            ExecSQL(sRCAS, "INSERT INTO PER.PER_ORGANIZATION (UPC, UNIT_NAME, RPT_SEQ_CODE) VALUES ('W1AA01', 'HHC 1-111 IN', '0011')")
+            ExecSQL(sRCAS, "INSERT INTO PER.PER_SOLDIER (SOLDIER_ID, SOLDIER_NAME, SSN_SM, GR_ABBR_CD, UPC) VALUES ('S1', 'DOE JOHN A', '123456789', 'SGT', 'W1AA01')")
+            ExecSQL(sRCAS, "INSERT INTO PER.RPAM_SOLDIER_REPORT (SOLDIER_ID, REPORT_RUN_DT, LAST_CLOSE_AYEDT, REASON) VALUES ('S1', to_date('2011-03-01', 'YYYY-MM-DD'), to_date('2011-02-28', 'YYYY-MM-DD'), 'Annual')")
+            ExecSQL(sRCAS, "INSERT INTO PER.RPAM_REPORT_CONTENT (SOLDIER_ID, REPORT_RUN_DT, ANNIVERSARY_YEAR_END_DT, CONTENT) VALUES ('S1', to_date('2011-03-01', 'YYYY-MM-DD'), to_date('2011-02-28', 'YYYY-MM-DD'), '{\rtf1\ansi NGB Form 23, DOE JOHN A\par}')")
+            Call New twExportLog().ExportLog_Insert("PQR Officer", #6/1/2010#, "tester", Now, "ROE JANE", Nothing, Guid.Empty)
+            Dim ofrmRPAM As New frmNewRPAM
+            ofrmRPAM.Show()
+            ofrmRPAM.cmdFind.PerformClick()
+            CType(ofrmRPAM.grdRPAMs, DataGridView).Rows(0).Selected = True
+
+            Assert.Empty(TestProgram.Answering(Sub() ofrmRPAM.mnuPrint.PerformClick()).Where(Function(s) s <> "frmBatchName"))
+            ofrmRPAM.Close()
+            oBatch.Load(System.IO.Directory.GetFiles(sPERMS, "*.xml").Single())
+            Assert.Equal("20110228", oBatch.SelectSingleNode("//IndexField[@Name='Effective Date']/@Value").Value)
+            Assert.Equal(1, TiffPages(Path.Combine(sPERMS, oBatch.SelectSingleNode("//Document/Pages/Page/@ImportFileName").Value)))
+            Dim ofrmExportLog As New frmExportLog
+            ofrmExportLog.Show()
+            ofrmExportLog.txtSoldierSSN.Text = "123456789"
+            TestProgram.Click(ofrmExportLog, "Find")
+            Assert.Equal({"DOE JOHN A"}, CType(ofrmExportLog.grdLogs.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(o) o("Soldier_Name").ToString))
+            ofrmExportLog.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub WaitForPrintJobToComplete_FailsAfterItsLimitWhenNothingPrints()
         PrintJobStarting(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".tif"))
