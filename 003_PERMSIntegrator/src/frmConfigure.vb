@@ -238,10 +238,14 @@ Partial Public Class frmConfigure
             txtPrinterPort.Text = GetValue(enConfigKey.EXPORT_PRINTER_PORT)
             txtAcrobatReader.Text = GetValue(enConfigKey.ACROBAT_READER_PATH)
             ckboxLogData.Checked = (GetValue(enConfigKey.LOGTOFILE) = "True")
+            txtWordPath.Text = GetValue(enConfigKey.WORD_PATH)
+            chkBold.Checked = (GetValue(enConfigKey.TIFF_BOLD) = "True")
+            ckboxUsePdfToSendDocs.Checked = (GetValue(enConfigKey.USE_PDF_TO_SEND_DOCS) = "True")
 
             'Database
             txtSQLServer.Text = GetValue(enConfigKey.SQL_SERVER)
             radAuthenticationMethodSQL.Checked = (GetValue(enConfigKey.SQL_INTEGRATED) = "False")
+            radAuthenticationMethod_CheckedChanged(Me, EventArgs.Empty)
             txtSQLLogin.Text = GetValue(enConfigKey.SQL_LOGIN)
             txtSQLPassword.Text = GetValue(enConfigKey.SQL_PASSWORD)
             rbtnLinkedServerConnection.Checked = (GetValue(enConfigKey.ORACLECNNTYPE) = "LinkedServer")
@@ -262,6 +266,9 @@ Partial Public Class frmConfigure
 
             'MILPO Order
             ckBoxSplit.Checked = (GetValue(enConfigKey.SPLIT_BATCHES).ToUpper = "TRUE")
+
+            'AFCOS
+            txtAFCOSHeader.Text = GetValue(enConfigKey.AFCOS_HEADER)
 
             'License
             txtLicense.Text = GetValue(enConfigKey.LICENSE_KEY)
@@ -408,6 +415,9 @@ Partial Public Class frmConfigure
             SetValue(enConfigKey.EXPORT_PRINTER_PORT, txtPrinterPort.Text)
             SetValue(enConfigKey.ACROBAT_READER_PATH, txtAcrobatReader.Text)
             SetValue(enConfigKey.LOGTOFILE, ckboxLogData.Checked.ToString)
+            SetValue(enConfigKey.WORD_PATH, txtWordPath.Text)
+            SetValue(enConfigKey.TIFF_BOLD, chkBold.Checked.ToString)
+            SetValue(enConfigKey.USE_PDF_TO_SEND_DOCS, ckboxUsePdfToSendDocs.Checked.ToString)
             Me.Close()
 
         Catch ex As Exception
@@ -781,6 +791,7 @@ Partial Public Class frmConfigure
 
     Private Sub cmdSaveAFCOS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveAFCOS.Click
         Try
+            SetValue(enConfigKey.AFCOS_HEADER, txtAFCOSHeader.Text)
             SaveAFCOSTypes()
             Me.Close()
 

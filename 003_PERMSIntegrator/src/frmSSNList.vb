@@ -11,16 +11,11 @@ Public Class frmSSNList
             If Me.txtList.Text = "" Then
                 sArray = Nothing
             Else
-                ' Splitting on vbCr alone leaves each line feed at the start of the next entry, so
-                ' "123456789", vbCrLf, "987654321" gives "123456789" and a 10-character line feed
-                ' + "987654321".
-                sArray = Me.txtList.Text.Split(vbCr)
+                ' A pasted list ends its lines with vbCrLf, one typed under Mono with vbLf alone.
+                sArray = Me.txtList.Text.Split({vbCrLf, vbLf}, StringSplitOptions.None)
                 Dim i As Integer
                 For i = 0 To sArray.Length - 1
-                    If sArray(i).Length > 9 Then
-                        ' This drops that leading line feed.
-                        sArray(i) = sArray(i).Substring(1)
-                    ElseIf sArray(i).Length < 9 Then
+                    If sArray(i).Length < 9 Then
                         ' Short entries become Nothing slots, and the array keeps its length.
                         sArray(i) = Nothing
                     End If

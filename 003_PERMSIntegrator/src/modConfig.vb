@@ -12,6 +12,7 @@ Module modConfig
 
     Public Enum enConfigKey
         ACROBAT_READER_PATH
+        AFCOS_HEADER
         DA21_DOC_TYPE
         DA21_SERVER
         EFFECTIVEDATEFORRPAMNGB23
@@ -40,6 +41,9 @@ Module modConfig
         SQL_SERVER
         SSL
         TIFFDB
+        TIFF_BOLD
+        USE_PDF_TO_SEND_DOCS
+        WORD_PATH
         XML_IMPORT_DIRECTORY
     End Enum
 
@@ -49,6 +53,7 @@ Module modConfig
     Public Function ConfigKeyName(ByVal eKey As enConfigKey) As String
         Select Case eKey
             Case enConfigKey.ACROBAT_READER_PATH : Return "AcrobatReaderPath"
+            Case enConfigKey.AFCOS_HEADER : Return "AFCOSHeader"
             Case enConfigKey.DA21_DOC_TYPE : Return "DA21DocType"
             Case enConfigKey.DA21_SERVER : Return "DA21Server"
             Case enConfigKey.EFFECTIVEDATEFORRPAMNGB23 : Return "EffectiveDateForRPAMNGB23"
@@ -77,6 +82,9 @@ Module modConfig
             Case enConfigKey.SQL_SERVER : Return "SQLServer"
             Case enConfigKey.SSL : Return "SSL"
             Case enConfigKey.TIFFDB : Return "TIFFDB"
+            Case enConfigKey.TIFF_BOLD : Return "TIFFBold"
+            Case enConfigKey.USE_PDF_TO_SEND_DOCS : Return "UsePDFToSendDocs"
+            Case enConfigKey.WORD_PATH : Return "WordPath"
             Case Else : Return "XMLImportDirectory"
         End Select
     End Function

@@ -110,9 +110,13 @@ Public Class frmConfigureTests
     Public Sub SaveOnEachTab_StoresWhatWasTyped_AndTheReopenedScreenShowsIt()
         Using oServer As New ScratchServer
             Dim ofrmConfigure As frmConfigure = Open()
+            Assert.False(ofrmConfigure.txtSQLLogin.Enabled Or ofrmConfigure.txtSQLPassword.Enabled)
             ofrmConfigure.txtXMLImportDirectory.Text = "/perms/imports"
             ofrmConfigure.ckBoxTiffdb.Checked = True
             ofrmConfigure.txtAcrobatReader.Text = "/opt/AcroRd32.exe"
+            ofrmConfigure.txtWordPath.Text = "/opt/Word/winword.exe"
+            ofrmConfigure.chkBold.Checked = True
+            ofrmConfigure.ckboxUsePdfToSendDocs.Checked = True
             Assert.Empty(Click(ofrmConfigure.cmdSave))
             Assert.True(ofrmConfigure.IsDisposed)
 
@@ -138,6 +142,10 @@ Public Class frmConfigureTests
             Assert.Empty(Click(ofrmConfigure.cmdSaveMILPOOrder))
 
             ofrmConfigure = Open()
+            ofrmConfigure.txtAFCOSHeader.Text = "STATE OF TEXAS" & vbCrLf & "ADJUTANT GENERAL'S DEPARTMENT"
+            Assert.Empty(Click(ofrmConfigure.cmdSaveAFCOS))
+
+            ofrmConfigure = Open()
             ofrmConfigure.txtLicense.Text = "KEY-0001"
             ofrmConfigure.cboState.Text = "TX-ARNG"
             Assert.Empty(Click(ofrmConfigure.cmdSaveLicense))
@@ -160,6 +168,8 @@ Public Class frmConfigureTests
                 Assert.Equal("/perms/imports", .txtXMLImportDirectory.Text)
                 Assert.True(.ckBoxTiffdb.Checked)
                 Assert.Equal("/opt/AcroRd32.exe", .txtAcrobatReader.Text)
+                Assert.Equal({"/opt/Word/winword.exe", "True", "True"}, {.txtWordPath.Text, .chkBold.Checked.ToString, .ckboxUsePdfToSendDocs.Checked.ToString})
+                Assert.Equal("STATE OF TEXAS" & vbCrLf & "ADJUTANT GENERAL'S DEPARTMENT", .txtAFCOSHeader.Text)
                 Assert.Equal("s3cret", .txtSQLPassword.Text)
                 Assert.True(.rbtnLinkedServerConnection.Checked)
                 Assert.Equal("NGB 23", .txtNGB23DocType.Text)

@@ -122,7 +122,8 @@ Namespace Global.System.Data.OleDb
                     Loop
                     eKind = If(c = "@"c, TokenKind.Variable, TokenKind.Word)
                 ElseIf Char.IsDigit(c) Then
-                    Do While j < sText.Length AndAlso (Char.IsLetterOrDigit(sText(j)) OrElse sText(j) = "."c)
+                    ' A number ends where a letter other than an exponent's e follows it, as SQL Server reads "1and" as "1 and".
+                    Do While j < sText.Length AndAlso (Char.IsDigit(sText(j)) OrElse sText(j) = "."c OrElse (Char.ToUpperInvariant(sText(j)) = "E"c AndAlso j + 1 < sText.Length AndAlso "+-0123456789".IndexOf(sText(j + 1)) > -1))
                         j += 1
                     Loop
                     eKind = TokenKind.Number
@@ -137,7 +138,7 @@ Namespace Global.System.Data.OleDb
                     j += 1
                 End If
                 oTokens.Add(New Token(eKind, sText.Substring(i, j - i), bSpaced))
-                bSpaced = False
+                bSpaced = eKind = TokenKind.Number AndAlso j < sText.Length AndAlso Char.IsLetter(sText(j))
                 i = j
             Loop
             Return oTokens
