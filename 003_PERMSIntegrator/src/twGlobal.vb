@@ -30,7 +30,7 @@ Public Class twGlobal
                 System.IO.Directory.CreateDirectory(PERMSTempWorkingFolder & "\PQ")
             End If
             If Not File.Exists(PERMSTempWorkingFolder & "\PERMSIntegrator.txt") Then
-                File.Create(PERMSTempWorkingFolder & "\PERMSIntegrator.txt")
+                File.Create(PERMSTempWorkingFolder & "\PERMSIntegrator.txt").Close()
             End If
             If System.IO.Directory.Exists(PERMSTempWorkingFolder) Then
                 Return PERMSTempWorkingFolder

@@ -85,7 +85,7 @@ Public Class twLog
                 sMessage = ex.Message
             End If
 
-            sSQL = "Insert Into MelnoDorServices.dbo.ErrorLog([ErrorLogID],[LogDate],[Source],[Message],[TargetSite],[StackTrace]) Values(NewID(), GETDATE(), '" & ex.Source.Replace("'", "''") & "','" & sMessage.Replace("'", "''").Replace(vbCrLf, "") & "', '" & ex.TargetSite.Name.Replace("'", "''") & "', '" & ex.StackTrace.Replace("'", "''") & "')"
+            sSQL = "Insert Into MelnoDorServices.dbo.ErrorLog([ErrorLogID],[LogDate],[Source],[Message],[TargetSite],[StackTrace]) Values(NewID(), GETDATE(), '" & (ex.Source & "").Replace("'", "''") & "','" & sMessage.Replace("'", "''").Replace(vbCrLf, "") & "', '" & If(ex.TargetSite Is Nothing, "", ex.TargetSite.Name).Replace("'", "''") & "', '" & (ex.StackTrace & "").Replace("'", "''") & "')"
 
             ExecSQL(ExportLogConnection(), sSQL, CommandType.Text)
 

@@ -1,7 +1,7 @@
 Imports System.Data
 
 ''' <summary>
-''' The program's database and data files: the update scripts of the SQL folder, the export log and
+''' The program's database and data files: the update scripts of the SQL folder, the export log, the error log and
 ''' the stored procedures reached through modData, and the RCAS and PQR queries of SQLCatalog.xml.
 ''' </summary>
 Public Class DatabaseTests
@@ -74,6 +74,15 @@ Public Class DatabaseTests
 
             Dim oError As Exception = Assert.ThrowsAny(Of Exception)(Function() DataSQL(sCN(), "SELECT Missing FROM export_log"))
             Assert.Equal("*modData.DataSQL SELECT Missing FROM export_log", oError.Source)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErrorLogKeepsAnExceptionNeverThrown_AsTheImportLogsAWrongFolder()
+        Using oServer As New ScratchServer
+            twLog.NewErrorLog(New Exception("Invalid destination folder 'Z:\PERMS'."))
+
+            Assert.Equal({"Invalid destination folder 'Z:\PERMS'."}, Column(New twLog().GetErrorLog(""), "Message"))
         End Using
     End Sub
 

@@ -97,7 +97,11 @@ Public Class MainWindowTests
             File.WriteAllText(Path.Combine(sOrders, "order1.doc"), "<html><body>" & vbCrLf & "<p>ORDERS 045-012    14 February 2011</p>" & vbCrLf &
                               "<p>DOE JOHN A   123-45-6789   SGT   HHC 1-111 IN</p>" & vbCrLf & "<p>You are RELEASED FROM active duty. EFFECTIVE DATE: 01 Mar 2011.</p>" & vbCrLf & "</body></html>")
 
-            Using oProgram As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestProgram.Folder, "PERMSIntegrator.exe") & """ """ & sOrders & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+            ' A user on whose machine the program never ran: its working folder doesn't exist yet.
+            Dim oStart As New ProcessStartInfo("mono", """" & Path.Combine(TestProgram.Folder, "PERMSIntegrator.exe") & """ """ & sOrders & """") With {.UseShellExecute = False, .RedirectStandardError = True}
+            oStart.EnvironmentVariables("HOME") = Path.Combine(oServer.Folder, "Home")
+            System.IO.Directory.CreateDirectory(oStart.EnvironmentVariables("HOME"))
+            Using oProgram As Process = Process.Start(oStart)
                 Dim oError As Threading.Tasks.Task(Of String) = oProgram.StandardError.ReadToEndAsync()
                 Dim bExited As Boolean = oProgram.WaitForExit(120000)
                 If Not bExited Then oProgram.Kill()
