@@ -116,7 +116,7 @@ Public Class frmAFCOSOrdImp
                 doc.Save(generatedPdf)
 
                 ' Opens the PDF with the shell's default handler.
-                Process.Start(generatedPdf)
+                ShellOpen(generatedPdf)
             End If
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then

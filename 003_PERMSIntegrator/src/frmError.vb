@@ -46,7 +46,7 @@ Public Class frmError
     End Sub
     Private Sub linkNGSupport_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkNGSupport.LinkClicked
         ' Addresses mail to whatever the link text shows.
-        Process.Start("mailto:" & linkNGSupport.Text)
+        ShellOpen("mailto:" & linkNGSupport.Text)
     End Sub
     Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
         Clipboard.SetText(txtError.Text)

@@ -93,7 +93,7 @@ Public Class frmSoldier_Data
     End Sub
 
     Private Sub btnTIFFImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTIFFImage.Click
-        Process.Start(PDFPath)
+        ShellOpen(PDFPath)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

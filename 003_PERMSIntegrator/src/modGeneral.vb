@@ -155,4 +155,17 @@ Module modGeneral
 
 #End Region
 
+    ''' <summary>
+    ''' Opens a file or an address (mailto:) with the desktop's program for it, as the shell does on
+    ''' Windows. Off Windows Mono 6.8's shell start finds xdg-open but never runs it, so the name is
+    ''' handed to xdg-open here.
+    ''' </summary>
+    Public Sub ShellOpen(ByVal sName As String)
+        If IO.Path.DirectorySeparatorChar = "/"c Then
+            Process.Start(New ProcessStartInfo("xdg-open", """" & sName & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(sName)
+        End If
+    End Sub
+
 End Module
