@@ -30,6 +30,7 @@ Partial Class frmMain
         Me.mnuPQR = New System.Windows.Forms.MenuItem()
         Me.mnuDA21 = New System.Windows.Forms.MenuItem()
         Me.mnuSetOrderData = New System.Windows.Forms.MenuItem()
+        Me.mnuMILPOOrders = New System.Windows.Forms.MenuItem()
         Me.mnuHistory = New System.Windows.Forms.MenuItem()
         Me.mnuExportHistory = New System.Windows.Forms.MenuItem()
         Me.mnuBatchesHistory = New System.Windows.Forms.MenuItem()
@@ -70,7 +71,7 @@ Partial Class frmMain
         'mnuDocuments
         '
         Me.mnuDocuments.Index = 1
-        Me.mnuDocuments.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuAFCOSOrders, Me.mnuRPAM, Me.mnuPQR, Me.mnuDA21, Me.mnuSetOrderData})
+        Me.mnuDocuments.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuAFCOSOrders, Me.mnuRPAM, Me.mnuPQR, Me.mnuDA21, Me.mnuSetOrderData, Me.mnuMILPOOrders})
         Me.mnuDocuments.MergeOrder = 1
         Me.mnuDocuments.Text = "&Documents"
         '
@@ -98,6 +99,11 @@ Partial Class frmMain
         '
         Me.mnuSetOrderData.Index = 4
         Me.mnuSetOrderData.Text = "&Set Order Data..."
+        '
+        'mnuMILPOOrders
+        '
+        Me.mnuMILPOOrders.Index = 5
+        Me.mnuMILPOOrders.Text = "&MILPO Orders"
         '
         'mnuHistory
         '
@@ -161,6 +167,7 @@ Partial Class frmMain
     Friend WithEvents mnuPQR As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDA21 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuSetOrderData As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuMILPOOrders As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHistory As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportHistory As System.Windows.Forms.MenuItem
     Friend WithEvents mnuBatchesHistory As System.Windows.Forms.MenuItem

@@ -64,8 +64,8 @@ Public Class twGlobalExportLog
     Public Shared Sub ExecuteSQLExportedBatch(ByVal sBatchName As String, ByRef grd As UltraGrid, Optional IsAFCOS As Boolean = False, Optional sAdditonalKey As String = "")
         Dim xrow As UltraGridRow
         Dim oTWExportLog As New twExportLog()
-        ' The name must match what GenerateSQLBatch saved. Outside MILPO mode that name is one
-        ' character plus "-SQL.xml". In MILPO mode it is "MILPO-SQL.xml".
+        ' The name must match what GenerateSQLBatch saved. Outside MILPO mode that name is the
+        ' first batch's name plus "-SQL.xml". In MILPO mode it is "MILPO-SQL.xml".
         Dim sFileName As String = GetValue(enConfigKey.XML_IMPORT_DIRECTORY, True) & "\" & sBatchName & "-SQL.xml"
         Dim xDoc As New System.Xml.XmlDocument
         Dim xDocElement As XmlNode
@@ -276,10 +276,11 @@ Public Class twGlobalExportLog
     End Function
 
     ''' <summary>
-    ''' sBatchName(0) is the first character of sBatchName. In MILPO mode each character is used as
-    ''' its own batch name, so "AB" checks "A.xml" and then "B.xml".
+    ''' sBatchName holds the names of the export's batch files (one per unit when batches are
+    ''' split). In MILPO mode each is checked, so {"A", "B"} checks "A.xml" and then "B.xml";
+    ''' otherwise only the first.
     ''' </summary>
-    Public Shared Sub GenerateSQLBatch(ByVal sBatchName As String, _
+    Public Shared Sub GenerateSQLBatch(ByVal sBatchName As String(), _
                                         ByVal sDocType As String, _
                                         ByVal sNameCell As String, _
                                         ByRef grd As UltraGrid, _
@@ -301,7 +302,7 @@ Public Class twGlobalExportLog
                                                 GetValue(enConfigKey.LICENSEE_STATE, False))
 
         If bMILPO Then
-            If sBatchName <> "" Then
+            If sBatchName.Length > 0 Then
 
                 For Each chr As String In sBatchName
                     iauditInc = 0
@@ -369,8 +370,7 @@ Public Class twGlobalExportLog
 
         If bOneAdded Then
             If bMILPO Then
-                ' The file name is fixed in MILPO mode, whatever characters the batch name
-                ' contained.
+                ' The file name is fixed in MILPO mode, whatever the batches are named.
                 xPERMSSQLBatch.Save(GetValue(enConfigKey.XML_IMPORT_DIRECTORY, True) & "\MILPO-SQL.xml")
             Else
                 xPERMSSQLBatch.Save(GetValue(enConfigKey.XML_IMPORT_DIRECTORY, True) & "\" & sBatchName(0) & "-SQL.xml")

@@ -128,8 +128,10 @@ Public Class twOrderSearchRCAS8
 
         Try
 
+            ' On RCAS 8 an order type is known by its format number, as the order type lookup,
+            ' the type map and GetAmPARTypes know it.
             If nTypeID > 0 Then
-                AddClause("T.PAR_TYP_GROUP_ID = " & nTypeID & " ")
+                AddClause("T.FORMAT_NBR = " & nTypeID & " ")
             End If
         Catch ex As Exception
             If ex.Source.Substring(0, 1) <> "*" Then

@@ -73,8 +73,9 @@ End Class
 
 ''' <summary>
 ''' A scratch SQL Server folder (the stand-in's server) that the program's config points at while a
-''' test runs: with the outside systems' databases and, unless asked not to, PERMSIntegrator made by
-''' the program's update scripts. Dispose puts the config file back.
+''' test runs, as its RCAS server too: with the outside systems' databases (schema PER among them)
+''' and, unless asked not to, PERMSIntegrator made by the program's update scripts. Dispose puts the
+''' config file back.
 ''' </summary>
 Public Class ScratchServer
     Implements IDisposable
@@ -90,6 +91,7 @@ Public Class ScratchServer
         System.IO.Directory.CreateDirectory(Server)
         SetValue(enConfigKey.SQL_SERVER, Server)
         SetValue(enConfigKey.SQL_INTEGRATED, "SSPI")
+        SetValue(enConfigKey.ORACLE_SERVER, Server)
         For Each sUpdates As String In System.IO.Directory.GetFiles(Path.Combine(TestProgram.Folder, "Servers"), "*.DBUpdates.xml")
             CreateDatabase(Path.GetFileName(sUpdates).Split("."c)(0), Path.GetDirectoryName(sUpdates), Path.GetFileName(sUpdates))
         Next
