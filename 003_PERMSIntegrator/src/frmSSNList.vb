@@ -14,7 +14,8 @@ Public Class frmSSNList
                 ' Splitting on vbCr alone leaves each line feed at the start of the next entry, so
                 ' "123456789", vbCrLf, "987654321" gives "123456789" and a 10-character line feed
                 ' + "987654321".
-                sArray = Me.txtList.Text.Split(vbCr)
+                ' Lines typed or pasted under Mono end in LF alone: they are made CR LF first.
+                sArray = Me.txtList.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Split(vbCr)
                 Dim i As Integer
                 For i = 0 To sArray.Length - 1
                     If sArray(i).Length > 9 Then

@@ -40,7 +40,7 @@ Public Class MainWindowTests
             For Each oCase In {New With {.Item = ofrmMain.mnuAFCOSOrders, .Screen = GetType(frmAFCOSOrdImp)},
                                New With {.Item = ofrmMain.mnuRPAM, .Screen = GetType(frmNewRPAM)},
                                New With {.Item = ofrmMain.mnuPQR, .Screen = GetType(frmPQR)},
-                               New With {.Item = ofrmMain.mnuDA21, .Screen = GetType(frmDA21Browser)},
+                               New With {.Item = ofrmMain.mnuDA21, .Screen = GetType(frmDA21)},
                                New With {.Item = ofrmMain.mnuExportHistory, .Screen = GetType(frmExportLog)},
                                New With {.Item = ofrmMain.mnuBatchesHistory, .Screen = GetType(frmBatchesLog)}}
                 colSeen = TestProgram.Answering(Sub() oCase.Item.PerformClick())
@@ -68,13 +68,16 @@ Public Class MainWindowTests
             TestProgram.Answering(Sub() ofrmMain.Show())
 
             Assert.False(New twLicenseKey().CheckValidLicense())
-            TestProgram.Answering(Sub() ofrmMain.mnuPQR.PerformClick())
-            Dim ofrmPQR As Form = ofrmMain.MdiChildren.Single()
-            Assert.Equal(FormWindowState.Maximized, ofrmPQR.WindowState)
-            ' The menu the main window shows (Mono's ActiveMenu: for a maximized screen, its own merge).
-            Dim oMenu As Menu = GetType(Form).GetProperty("ActiveMenu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ofrmMain)
-            Dim oExport As MenuItem = oMenu.MenuItems.Cast(Of MenuItem).Single(Function(o) o.Text = "&File").MenuItems.Cast(Of MenuItem).Single(Function(o) o.Text = "&Export")
-            Assert.False(oExport.Enabled)
+            For Each oItem As MenuItem In {ofrmMain.mnuPQR, ofrmMain.mnuDA21}
+                TestProgram.Answering(Sub() oItem.PerformClick())
+                Dim ofrmScreen As Form = ofrmMain.MdiChildren.Single()
+                Assert.Equal(FormWindowState.Maximized, ofrmScreen.WindowState)
+                ' The menu the main window shows (Mono's ActiveMenu: for a maximized screen, its own merge).
+                Dim oMenu As Menu = GetType(Form).GetProperty("ActiveMenu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ofrmMain)
+                Dim oExport As MenuItem = oMenu.MenuItems.Cast(Of MenuItem).Single(Function(o) o.Text = "&File").MenuItems.Cast(Of MenuItem).Single(Function(o) o.Text = "&Export")
+                Assert.False(oExport.Enabled)
+                ofrmScreen.Close()
+            Next
 
             Dim ofrmReportViewer As New frmReportViewer With {.ExportButton = True}
             ofrmReportViewer.Show()
