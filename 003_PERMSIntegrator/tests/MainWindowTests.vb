@@ -40,7 +40,7 @@ Public Class MainWindowTests
             For Each oCase In {New With {.Item = ofrmMain.mnuAFCOSOrders, .Screen = GetType(frmAFCOSOrdImp)},
                                New With {.Item = ofrmMain.mnuRPAM, .Screen = GetType(frmNewRPAM)},
                                New With {.Item = ofrmMain.mnuPQR, .Screen = GetType(frmPQR)},
-                               New With {.Item = ofrmMain.mnuDA21, .Screen = GetType(frmDA21Browser)},
+                               New With {.Item = ofrmMain.mnuDA21, .Screen = GetType(frmDA21)},
                                New With {.Item = ofrmMain.mnuMILPOOrders, .Screen = GetType(frmMILPOOrders)},
                                New With {.Item = ofrmMain.mnuExportHistory, .Screen = GetType(frmExportLog)},
                                New With {.Item = ofrmMain.mnuBatchesHistory, .Screen = GetType(frmBatchesLog)}}
@@ -69,7 +69,7 @@ Public Class MainWindowTests
             TestProgram.Answering(Sub() ofrmMain.Show())
 
             Assert.False(New twLicenseKey().CheckValidLicense())
-            For Each oItem As MenuItem In {ofrmMain.mnuPQR, ofrmMain.mnuMILPOOrders}
+            For Each oItem As MenuItem In {ofrmMain.mnuPQR, ofrmMain.mnuDA21, ofrmMain.mnuMILPOOrders}
                 TestProgram.Answering(Sub() oItem.PerformClick())
                 Dim ofrmScreen As Form = ofrmMain.MdiChildren.Single()
                 Assert.Equal(FormWindowState.Maximized, ofrmScreen.WindowState)
