@@ -87,6 +87,8 @@ Public Class ScratchServer
 
     Public Sub New(Optional ByVal bPERMSIntegrator As Boolean = True)
         TestProgram.Use()
+        ' Each test is a new run of the program: no earlier test's closed main window stops its exports.
+        gTerminateApp = False
         msConfigText = File.ReadAllText(msConfig)
         System.IO.Directory.CreateDirectory(Server)
         SetValue(enConfigKey.SQL_SERVER, Server)
