@@ -19,6 +19,8 @@ Public Class TestProgram
 
     Public Shared Sub Use()
         If Application.StartupPath <> Folder Then mono_runtime_set_main_args(1, {Path.Combine(Folder, "PERMSIntegrator.exe")})
+        ' The working folders, as the program's start makes them.
+        twGlobal.MyDocumentsExportTempFolder()
     End Sub
 
     ''' <summary>
