@@ -68,7 +68,7 @@ Public Class DA21Tests
     Public Sub TheBrowserShowsTheDA21ReportOfItsID()
         Using oServer As New ScratchServer
             AddDA21s()
-            Dim oFreePort As New Net.Sockets.TcpListener(Net.IPAddress.Any, 0)
+            Dim oFreePort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
             oFreePort.Start()
             Dim sServer As String = "localhost:" & CType(oFreePort.LocalEndpoint, Net.IPEndPoint).Port
             oFreePort.Stop()
