@@ -29,7 +29,7 @@ Partial Class frmMain
         Me.mnuRPAM = New System.Windows.Forms.MenuItem()
         Me.mnuPQR = New System.Windows.Forms.MenuItem()
         Me.mnuDA21 = New System.Windows.Forms.MenuItem()
-        Me.mnuSetOrderData = New System.Windows.Forms.MenuItem()
+        Me.mnuDocumentQueue = New System.Windows.Forms.MenuItem()
         Me.mnuMILPOOrders = New System.Windows.Forms.MenuItem()
         Me.mnuHistory = New System.Windows.Forms.MenuItem()
         Me.mnuExportHistory = New System.Windows.Forms.MenuItem()
@@ -71,7 +71,7 @@ Partial Class frmMain
         'mnuDocuments
         '
         Me.mnuDocuments.Index = 1
-        Me.mnuDocuments.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuAFCOSOrders, Me.mnuRPAM, Me.mnuPQR, Me.mnuDA21, Me.mnuSetOrderData, Me.mnuMILPOOrders})
+        Me.mnuDocuments.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuAFCOSOrders, Me.mnuRPAM, Me.mnuPQR, Me.mnuDA21, Me.mnuDocumentQueue, Me.mnuMILPOOrders})
         Me.mnuDocuments.MergeOrder = 1
         Me.mnuDocuments.Text = "&Documents"
         '
@@ -95,10 +95,10 @@ Partial Class frmMain
         Me.mnuDA21.Index = 3
         Me.mnuDA21.Text = "&DA 2-1"
         '
-        'mnuSetOrderData
+        'mnuDocumentQueue
         '
-        Me.mnuSetOrderData.Index = 4
-        Me.mnuSetOrderData.Text = "&Set Order Data..."
+        Me.mnuDocumentQueue.Index = 4
+        Me.mnuDocumentQueue.Text = "Document &Queue"
         '
         'mnuMILPOOrders
         '
@@ -166,7 +166,7 @@ Partial Class frmMain
     Friend WithEvents mnuRPAM As System.Windows.Forms.MenuItem
     Friend WithEvents mnuPQR As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDA21 As System.Windows.Forms.MenuItem
-    Friend WithEvents mnuSetOrderData As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuDocumentQueue As System.Windows.Forms.MenuItem
     Friend WithEvents mnuMILPOOrders As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHistory As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExportHistory As System.Windows.Forms.MenuItem

@@ -42,9 +42,9 @@ Public Class frmSoldier_Data
 
     Public ReadOnly Property EffectiveDate As String
         Get
-            ' Text follows the picker's Short format, so the string depends on the current
-            ' culture.
-            Return dpEffectiveDate.Text
+            ' The picker's Short format, so the string depends on the current culture. Taken from
+            ' Value: Mono's picker has no Text once the dialog is closed.
+            Return dpEffectiveDate.Value.ToShortDateString
         End Get
     End Property
 
@@ -88,7 +88,7 @@ Public Class frmSoldier_Data
             ' Save off to PERMS_DocTypes. 
             Insert_PERMS_Doc_Type(strConnectionString, _DocType)
         ElseIf cmbDocType.SelectedIndex > -1 Then
-            _DocType = cmbDocType.SelectedText
+            _DocType = cmbDocType.SelectedItem.DisplayText
         End If
     End Sub
 

@@ -132,6 +132,41 @@ Module modData
         End Try
 
     End Sub
+    ''' <summary>
+    ''' Stores a queued document's order data and file: its row is changed, or added when the queue
+    ''' does not hold it yet.
+    ''' </summary>
+    Public Sub Save_Document_Queue(ByVal sConn As String, ByVal gDocumentQueueID As Guid, ByVal sName As String, ByVal sSSN As String, _
+                                   ByVal sPERMSDocType As String, ByVal dtEffectiveDate As Date, ByVal sDocumentPath As String)
+        Dim oCnn As OleDbConnection
+        Dim oCmd As OleDbCommand
+
+        Try
+            oCnn = CNN(sConn)
+
+            ' The parameters stand in the same order in both statements.
+            oCmd = New OleDbCommand("UPDATE Document_Queue SET Name = ?, SSN = ?, PERMSDocType = ?, EffectiveDate = ?, DocumentPath = ? WHERE DocumentQueueID = ?", oCnn)
+            oCmd.Parameters.AddWithValue("@Name", sName)
+            oCmd.Parameters.AddWithValue("@SSN", sSSN)
+            oCmd.Parameters.AddWithValue("@PERMSDocType", sPERMSDocType)
+            oCmd.Parameters.AddWithValue("@EffectiveDate", dtEffectiveDate)
+            oCmd.Parameters.AddWithValue("@DocumentPath", sDocumentPath)
+            oCmd.Parameters.AddWithValue("@DocumentQueueID", gDocumentQueueID)
+            If oCmd.ExecuteNonQuery() = 0 Then
+                oCmd.CommandText = "INSERT INTO Document_Queue (Name, SSN, PERMSDocType, EffectiveDate, DocumentPath, DocumentQueueID) VALUES (?, ?, ?, ?, ?, ?)"
+                oCmd.ExecuteNonQuery()
+            End If
+
+            oCnn.Close()
+        Catch ex As Exception
+            If Not ex.Source.Substring(0, 1) = "*" Then
+                ex.Source = "*modData.Save_Document_Queue"
+            End If
+            Throw ex
+
+        End Try
+
+    End Sub
     Public Sub ExecSQLForImg(ByVal sConn As String, ByRef sSQL As String, ByVal imageData() As Byte)
         Dim oCnn As OleDbConnection
         Dim oCmd As OleDbCommand

@@ -11,39 +11,41 @@ Public Class DatabaseTests
     End Function
 
     <Fact>
-    Public Sub UpdateScripts_TakeALevel1DatabaseToTheTopLevel_KeepingItsRows()
+    Public Sub UpdateScripts_TakeALevel2DatabaseToTheTopLevel_KeepingItsRows()
         Using oServer As New ScratchServer(False)
             Dim sSQLFolder As String = Path.Combine(TestProgram.Folder, "SQL")
-            Dim sLevel1Folder As String = Path.Combine(oServer.Folder, "SQL1")
+            Dim sLevel2Folder As String = Path.Combine(oServer.Folder, "SQL2")
             Dim oUpdates As New Xml.XmlDocument
 
-            ' The scripts as a program of level 1 shipped them.
-            System.IO.Directory.CreateDirectory(sLevel1Folder)
+            ' The scripts as a program of level 2 shipped them.
+            System.IO.Directory.CreateDirectory(sLevel2Folder)
             oUpdates.Load(Path.Combine(sSQLFolder, "DBUpdates.xml"))
             For Each oScript As Xml.XmlNode In oUpdates.SelectNodes("//SQLScript")
-                If CInt(oScript.Attributes("DBLevel").Value) > 1 Then oScript.ParentNode.RemoveChild(oScript)
+                If CInt(oScript.Attributes("DBLevel").Value) > 2 Then oScript.ParentNode.RemoveChild(oScript)
             Next
-            oUpdates.Save(Path.Combine(sLevel1Folder, "DBUpdates.xml"))
+            oUpdates.Save(Path.Combine(sLevel2Folder, "DBUpdates.xml"))
             For Each sScript As String In System.IO.Directory.GetFiles(sSQLFolder, "*.sql")
-                File.Copy(sScript, Path.Combine(sLevel1Folder, Path.GetFileName(sScript)))
+                File.Copy(sScript, Path.Combine(sLevel2Folder, Path.GetFileName(sScript)))
             Next
             ExecSQL(sCN().Replace("initial catalog=PERMSIntegrator", "initial catalog=master"), "CREATE DATABASE [PERMSIntegrator]")
 
             Dim oConnection = CNN(sCN())
-            Dim oInstaller As New twSQLInstaller(sLevel1Folder, "DBUpdates.xml", oConnection)
+            Dim oInstaller As New twSQLInstaller(sLevel2Folder, "DBUpdates.xml", oConnection)
             Assert.True(oInstaller.RunScripts())
-            Assert.Equal(1, oInstaller.CurrentDBLevel())
+            Assert.Equal(2, oInstaller.CurrentDBLevel())
             oConnection.Close()
             Call New twExportLog().ExportLog_Insert("NGB 23", #3/1/2011#, "tester", #3/2/2011#, "DOE JOHN", Nothing, Guid.Empty)
+            ExecSQL(sCN(), "INSERT INTO Document_Queue (DocumentQueueID, Name, SSN, PERMSDocType, EffectiveDate) VALUES ('" & Guid.NewGuid.ToString & "', 'DOE JOHN', '123456789', 'Orders', '2011-03-01')")
 
             oConnection = CNN(sCN())
             oInstaller = New twSQLInstaller(sSQLFolder, "DBUpdates.xml", oConnection)
             Assert.True(oInstaller.RequiresUpdate())
             Assert.True(oInstaller.RunScripts())
-            Assert.Equal(2, oInstaller.CurrentDBLevel())
+            Assert.Equal(3, oInstaller.CurrentDBLevel())
             Assert.False(oInstaller.RequiresUpdate())
             oConnection.Close()
             Assert.Equal({"DOE JOHN"}, oServer.Values("PERMSIntegrator", "SELECT Soldier_Name FROM export_log"))
+            Assert.Equal({"DOE JOHN -"}, oServer.Values("PERMSIntegrator", "SELECT Name || ' ' || IFNULL(DocumentPath, '-') FROM Document_Queue"))
         End Using
     End Sub
 

@@ -24,8 +24,8 @@ Public Class MainWindowTests
 
             Assert.Equal({"MessageBoxForm", "frmSQLInstallationLogin"}, colSeen)
             Assert.Equal(oServer.Server, sServerShown)
-            Assert.Equal({"2"}, oServer.Values("PERMSIntegrator", "SELECT MAX(LevelID) FROM DBLevel"))
-            Assert.Equal("The database is at level 2.", ofrmMain.statusStripBottom.Text)
+            Assert.Equal({"3"}, oServer.Values("PERMSIntegrator", "SELECT MAX(LevelID) FROM DBLevel"))
+            Assert.Equal("The database is at level 3.", ofrmMain.statusStripBottom.Text)
             ofrmMain.Close()
         End Using
     End Sub
@@ -42,6 +42,7 @@ Public Class MainWindowTests
                                New With {.Item = ofrmMain.mnuPQR, .Screen = GetType(frmPQR)},
                                New With {.Item = ofrmMain.mnuDA21, .Screen = GetType(frmDA21)},
                                New With {.Item = ofrmMain.mnuMILPOOrders, .Screen = GetType(frmMILPOOrders)},
+                               New With {.Item = ofrmMain.mnuDocumentQueue, .Screen = GetType(frmDocumentQueue)},
                                New With {.Item = ofrmMain.mnuExportHistory, .Screen = GetType(frmExportLog)},
                                New With {.Item = ofrmMain.mnuBatchesHistory, .Screen = GetType(frmBatchesLog)}}
                 colSeen = TestProgram.Answering(Sub() oCase.Item.PerformClick())
@@ -49,7 +50,6 @@ Public Class MainWindowTests
                 Assert.Contains(ofrmMain.MdiChildren, Function(oChild) oChild.GetType() Is oCase.Screen)
             Next
             Assert.Equal({"frmConfigure"}, TestProgram.Answering(Sub() ofrmMain.mnuConfiguration.PerformClick()))
-            Assert.Equal({"frmSoldier_Data"}, TestProgram.Answering(Sub() ofrmMain.mnuSetOrderData.PerformClick()))
             Assert.Equal({"frmSQLInstallationLogin"}, TestProgram.Answering(Sub() ofrmMain.mnuUpdateDatabase.PerformClick()))
 
             gTerminateApp = False
