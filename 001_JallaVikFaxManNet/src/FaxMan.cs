@@ -52,6 +52,7 @@ namespace JallaVik.FaxManNet
 		private Modems _Modems;
 		private Server _Server;
 		private Timer timer;
+		private int dispatching;
 		private FaxEventSink faxSink;
 		private System.ComponentModel.ISite m_curSite;
 		#endregion
@@ -360,8 +361,9 @@ namespace JallaVik.FaxManNet
 		{
 			Log logs = new Log();
 			int retVal = FaxDll.FaxLogQuery(this.AppInfo,query);
+			if(retVal < 0) return logs;
 			IntPtr buffer;
-			while(FaxDll.FaxLogNext(this.AppInfo,out buffer)<=1)
+			while((retVal = FaxDll.FaxLogNext(this.AppInfo,out buffer)) == 1 || retVal == 0)
 			{
 				if(buffer.ToInt32()!=0)
 				{
@@ -518,8 +520,17 @@ namespace JallaVik.FaxManNet
 
 		private void timer_Elapsed(object sender, ElapsedEventArgs e)
 		{
-			if(this.faxSink != null)
-				this.faxSink.Dispatch();
+			if(Interlocked.CompareExchange(ref dispatching, 1, 0) != 0)
+				return;
+			try
+			{
+				if(this.faxSink != null)
+					this.faxSink.Dispatch();
+			}
+			finally
+			{
+				Interlocked.Exchange(ref dispatching, 0);
+			}
 		}
 	}
 }
