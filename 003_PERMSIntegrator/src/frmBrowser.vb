@@ -87,7 +87,7 @@ Public Class frmBrowser
         ' then writes the HTML into it.
         Try
 100:        With Me.oWebBrowser
-102:            .Navigate("") 'Issue #18
+102:            .Navigate("")
 104:            Application.DoEvents()
 106:            Select Case .ReadyState
                     Case WebBrowserReadyState.Complete

@@ -1,7 +1,7 @@
 Imports BitMiracle.LibTiff.Classic
 
 ''' <summary>
-''' Export printing (issue 11): the jobs print to the PERMSIntegrator TIFF printer, which writes
+''' Export printing: the jobs print to the PERMSIntegrator TIFF printer, which writes
 ''' the TIFF to the file PrintJobStarting named. Needs the printer set up (stubs/Printer/setup.sh).
 ''' </summary>
 Public Class ExportPrintingTests
