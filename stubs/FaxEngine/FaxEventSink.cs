@@ -4,7 +4,6 @@
 // Dispatch raises EventReceived for them on the caller's thread.
 using System;
 using System.Collections.Generic;
-using System.Threading;
 using JallaVik.FaxManNet;
 
 namespace FaxCore
@@ -43,7 +42,6 @@ namespace FaxCore
 		public event EventSinkHandler EventReceived;
 
 		private Queue<EventSinkArgs> queue = new Queue<EventSinkArgs>();
-		private object dispatching = new object();
 
 		/// <summary>
 		/// A sink named for its user. The server here tells its sinks apart by reference, so two
@@ -75,28 +73,20 @@ namespace FaxCore
 		}
 
 		/// <summary>
-		/// Raises EventReceived for each queued message, in order. A call made while another
-		/// dispatches returns at once.
+		/// Raises EventReceived for each queued message, in order. FaxMan's timer makes one call
+		/// at a time.
 		/// </summary>
 		public void Dispatch()
 		{
-			if(!Monitor.TryEnter(dispatching)) return;
-			try
+			while(true)
 			{
-				while(true)
+				EventSinkArgs args;
+				lock(queue)
 				{
-					EventSinkArgs args;
-					lock(queue)
-					{
-						if(queue.Count == 0) return;
-						args = queue.Dequeue();
-					}
-					if(EventReceived != null) EventReceived(this, args);
+					if(queue.Count == 0) return;
+					args = queue.Dequeue();
 				}
-			}
-			finally
-			{
-				Monitor.Exit(dispatching);
+				if(EventReceived != null) EventReceived(this, args);
 			}
 		}
 
