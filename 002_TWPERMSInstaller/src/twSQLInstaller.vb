@@ -197,7 +197,7 @@ Public Class twSQLInstaller
                     oComm = New OleDbCommand(sSQL.ToString, moConnection, oTrans)
                     ' Ten minutes?!?!  Got a big database?
                     oComm.CommandTimeout = 600
-                    RaiseEvent Progress(lCumSize, lFileSize, sMessage)
+                    RaiseEvent Progress(Math.Min(lCumSize, lFileSize), lFileSize, sMessage)
                     Try
                         oComm.ExecuteNonQuery()
                     Catch ex2 As Exception
@@ -207,6 +207,15 @@ Public Class twSQLInstaller
                 End If
                 sLine = rdSQL.ReadLine()
             Loop
+            If sSQL.ToString.Trim.Length > 0 Then
+                oComm = New OleDbCommand(sSQL.ToString, moConnection, oTrans)
+                oComm.CommandTimeout = 600
+                Try
+                    oComm.ExecuteNonQuery()
+                Catch ex2 As Exception
+                    Throw New Exception("Error executing SQL in " & sScript & "!" & vbNewLine & vbNewLine & ex2.Message & vbNewLine & vbNewLine & "SQL: " & vbNewLine & sSQL.ToString())
+                End Try
+            End If
         Catch ex As Exception
             'Failure, requires rollback.
             oTrans.Rollback()
@@ -215,6 +224,8 @@ Public Class twSQLInstaller
             Else
                 Throw ex
             End If
+        Finally
+            rdSQL.Close()
         End Try
 
         Try
