@@ -141,7 +141,7 @@ Partial Public Class PERMSInterface
         Dim oBitmap As System.Drawing.Bitmap = Nothing
 
         Dim bProcessed As Boolean = False
-        Dim sDestinationFolder As String = "C:  \"
+        Dim sDestinationFolder As String = "C:\"
 
         Try
             'split the pages
@@ -158,19 +158,22 @@ Partial Public Class PERMSInterface
 
         If bProcessed Then
 
-            If iPages Then
-                For i = 0 To iPages - 1
-                    Dim sGuid As String = Guid.NewGuid().ToString()
+            Try
+                If iPages Then
+                    For i = 0 To iPages - 1
+                        Dim sGuid As String = Guid.NewGuid().ToString()
 
-                    oImage.SelectActiveFrame(Drawing.Imaging.FrameDimension.Page, i)
-                    Dim bmpSinglePage As System.Drawing.Bitmap = oImage.Clone()
-                    Dim strDest As String = sDestinationFolder & sGuid & ".Tiff"
-                    bmpSinglePage.Save(strDest)
-                Next i
-            End If
-
-            oImage.Dispose()
-            oBitmap.Dispose()
+                        oImage.SelectActiveFrame(Drawing.Imaging.FrameDimension.Page, i)
+                        Using bmpSinglePage As System.Drawing.Bitmap = oImage.Clone()
+                            Dim strDest As String = sDestinationFolder & sGuid & ".Tiff"
+                            bmpSinglePage.Save(strDest)
+                        End Using
+                    Next i
+                End If
+            Finally
+                oImage.Dispose()
+                oBitmap.Dispose()
+            End Try
 
         End If
 
