@@ -106,7 +106,6 @@ Optional ByVal sDocumentFormat As String = "", Optional ByVal sSID1 As String = 
     Public Function AddDocument(ByVal sDocType As String, ByVal sSoldierSSN As String, ByVal dExportDate As Date, ByVal sSoldierName As String, _
                                 ByVal sUserName As String, ByVal dEffectiveDate As Date, ByVal sKey As String) As XmlNode
 
-        Dim oDocumentNode As XmlNode = Nothing
         Dim oNewDocumentNode As XmlNode = moXMLDoc.CreateElement("Document")
         DocumentsNode.AppendChild(oNewDocumentNode)
         AddIndexField(oNewDocumentNode, "Doc_Type", sDocType)
@@ -117,7 +116,7 @@ Optional ByVal sDocumentFormat As String = "", Optional ByVal sSID1 As String = 
         If dEffectiveDate > #12:00:00 AM# Then AddIndexField(oNewDocumentNode, "dEffective", CStr(dEffectiveDate))
         AddIndexField(oNewDocumentNode, "Additional Key", sKey)
 
-        AddDocument = oDocumentNode
+        AddDocument = oNewDocumentNode
     End Function
 
 
