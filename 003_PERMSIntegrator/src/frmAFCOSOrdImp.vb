@@ -282,7 +282,7 @@ Public Class frmAFCOSOrdImp
     End Sub
 
     ''' <summary>
-    ''' Errors here are neither logged nor shown.
+    ''' Errors here are logged but not shown.
     ''' </summary>
     Private Sub LoadGridOrders(ByVal sWhere As String)
 
@@ -295,6 +295,10 @@ Public Class frmAFCOSOrdImp
             GetRanks()
 
         Catch ex As Exception
+            If Not ex.Source.Substring(0, 1) = "*" Then
+                ex.Source = "*" & TypeName(Me) & ".LoadGridOrders"
+            End If
+            NewErrorLog(ex)
         End Try
     End Sub
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
@@ -436,10 +440,14 @@ Public Class frmAFCOSOrdImp
                 Dim oTR As StreamReader
                 Dim oDoc As StreamReader
 20:             oTR = New StreamReader(xslFileName)
+                oTR.Close()
 70:             oTR = New StreamReader(xmlFileName)
 90:             oDoc = oTR
-100:            oDSet.ReadXml(oTR)
-110:            oDoc.Close()
+                Try
+100:                oDSet.ReadXml(oTR)
+                Finally
+110:                oDoc.Close()
+                End Try
 120:            oDoc = Nothing
 130:
             End If
@@ -853,43 +861,52 @@ Public Class frmAFCOSOrdImp
                         PrintJobStarting(sOrdTiffName)
 
                         If bGenerateAsPdf = True Then
+                            Try
 
-                            Dim loadOptions As Aspose.Pdf.HtmlLoadOptions = New Aspose.Pdf.HtmlLoadOptions()
-                            ' The source file is parsed as HTML whatever its extension.
-                            Dim doc As Aspose.Pdf.Document = New Aspose.Pdf.Document(New MemoryStream(System.IO.File.ReadAllBytes(sExportedFile)), loadOptions)
+                                Dim loadOptions As Aspose.Pdf.HtmlLoadOptions = New Aspose.Pdf.HtmlLoadOptions()
+                                ' The source file is parsed as HTML whatever its extension.
+                                Dim doc As Aspose.Pdf.Document = New Aspose.Pdf.Document(New MemoryStream(System.IO.File.ReadAllBytes(sExportedFile)), loadOptions)
 
-                            ' Aspose page numbers start at 1, so the counter starts at 1 to match
-                            ' the positions passed to Pages.Delete.
-                            Dim pageCount As Integer = 1
-                            Dim arrayIndexToDelete As List(Of Integer) = New List(Of Integer)()
+                                ' Aspose page numbers start at 1, so the counter starts at 1 to match
+                                ' the positions passed to Pages.Delete.
+                                Dim pageCount As Integer = 1
+                                Dim arrayIndexToDelete As List(Of Integer) = New List(Of Integer)()
 
-                            ' This is going to parse the pages of the pdf and delete the ones that have no content
-                            For Each page As Aspose.Pdf.Page In doc.Pages
-                                ' A page is dropped when it has no content, annotations or images,
-                                ' or when it has no extractable text. Because of the Or, a page
-                                ' holding only an image and no text is also dropped.
-                                If ((page.Contents.Count = 0) And (page.Annotations.Count = 0) And (page.Resources.Images.Count = 0)) Or PdfPageHasNoText(page) Then
-                                    arrayIndexToDelete.Add(pageCount)
+                                ' This is going to parse the pages of the pdf and delete the ones that have no content
+                                For Each page As Aspose.Pdf.Page In doc.Pages
+                                    ' A page is dropped when it has no content, annotations or images,
+                                    ' or when it has no extractable text and no images. A page
+                                    ' holding only an image and no text is kept.
+                                    If ((page.Contents.Count = 0) And (page.Annotations.Count = 0) And (page.Resources.Images.Count = 0)) Or (PdfPageHasNoText(page) And (page.Resources.Images.Count = 0)) Then
+                                        arrayIndexToDelete.Add(pageCount)
+                                    End If
+                                    pageCount = pageCount + 1
+                                Next
+
+                                ' Indexes are collected first and deleted in one call after the loop,
+                                ' so positions do not shift while the pages are still being walked.
+                                If (arrayIndexToDelete.Count > 0) Then
+                                    doc.Pages.Delete(arrayIndexToDelete.ToArray())
                                 End If
-                                pageCount = pageCount + 1
-                            Next
 
-                            ' Indexes are collected first and deleted in one call after the loop,
-                            ' so positions do not shift while the pages are still being walked.
-                            If (arrayIndexToDelete.Count > 0) Then
-                                doc.Pages.Delete(arrayIndexToDelete.ToArray())
-                            End If
+                                doc.Save(PERMSDir & sOrdPDFName)
 
-                            doc.Save(PERMSDir & sOrdPDFName)
+                                ' The stored PDF bytes are read back from the saved file, so they
+                                ' reflect the blank-page removal.
+                                If bNeedsInsert = False Then
+                                    Afcos.ExportLog_Insert(sAdditionalKeyStr, sSoldierRank, sDocTypeString, eff, System.Environment.UserName, System.DateTime.Now, sName, iPersonelID, sOriFileName, File.ReadAllBytes(PERMSDir & sOrdPDFName))
+                                Else
+                                    Afcos.ExportLog_UPDATE(lOrderID, sAdditionalKeyStr, sSoldierRank, sDocTypeString, eff, System.Environment.UserName, System.DateTime.Now, sName, iPersonelID, sOriFileName, File.ReadAllBytes(PERMSDir & sOrdPDFName))
+                                End If
 
-                            ' The stored PDF bytes are read back from the saved file, so they
-                            ' reflect the blank-page removal.
-                            If bNeedsInsert = False Then
-                                Afcos.ExportLog_Insert(sAdditionalKeyStr, sSoldierRank, sDocTypeString, eff, System.Environment.UserName, System.DateTime.Now, sName, iPersonelID, sOriFileName, File.ReadAllBytes(PERMSDir & sOrdPDFName))
-                            Else
-                                Afcos.ExportLog_UPDATE(lOrderID, sAdditionalKeyStr, sSoldierRank, sDocTypeString, eff, System.Environment.UserName, System.DateTime.Now, sName, iPersonelID, sOriFileName, File.ReadAllBytes(PERMSDir & sOrdPDFName))
-                            End If
+                            Catch ex As Exception
+                                NewTraceLogEntry("The order " & sAdditionalKeyStr.Trim & " (" & sDocTypeString & ") for the soldier " & sName.Trim & " could not be converted or stored.")
+                                NewErrorLog(ex)
+                                bImpError = True
+                                lNumOrdNotImp = lNumOrdNotImp + 1
 
+                                Continue For
+                            End Try
                         End If
                         NewTraceLogEntry("File conversion complete." & PERMSDir & sOrdPDFName)
 
