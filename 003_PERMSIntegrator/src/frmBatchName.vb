@@ -9,8 +9,8 @@ Public Class frmBatchName
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
 
         ' With no control box, the form closes only when a valid name sets DialogResult to OK.
-        If txtBatchName.Text <> "" Then
-            ' A name made only of spaces passes both checks.
+        If txtBatchName.Text.Trim() <> "" Then
+            ' A name made only of spaces fails the required check.
             If txtBatchName.Text.Contains("&") Or txtBatchName.Text.Contains("<") Or txtBatchName.Text.Contains(">") Or txtBatchName.Text.Contains("'") Or txtBatchName.Text.Contains("""") Or txtBatchName.Text.Contains(",") Then
                 MessageBox.Show("The Export Batch Name contains any of the following illegal characters ['&', '<', '>', ',' , '''] ", "Critical Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
