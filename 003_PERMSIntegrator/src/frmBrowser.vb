@@ -83,7 +83,7 @@ Public Class frmBrowser
     End Property
 
     Public Sub WriteHTML(ByVal sHTML As String)
-        ' Clears the page and pumps messages once or twice so the control can build its Document,
+        ' Clears the page and pumps messages until the control has built its Document,
         ' then writes the HTML into it.
         Try
 100:        With Me.oWebBrowser
@@ -95,6 +95,9 @@ Public Class frmBrowser
                     Case Else
 110:                    Application.DoEvents()
                 End Select
+                While .Document Is Nothing
+                    Application.DoEvents()
+                End While
 112:            .Document.Write(sHTML)
             End With
         Catch oExcept As Exception
