@@ -265,6 +265,7 @@ Public Class frmFindOrderType
       If ex.Source.Substring(0, 1) <> "*" Then
         ex.Source = "*" & TypeName(Me) & ".cmdSelect_Click"
       End If
+      SelectClicked = False
       HandleEx(ex, Erl)
     End Try
   End Sub
