@@ -42,7 +42,7 @@ Public Class frmFindOrganization
 
                 ' Rows with a code show it first, so code "W1" and name "Alpha" list as "[W1]
                 ' Alpha".
-                If Not oDR.Item("orgstrUPC") Is Nothing AndAlso oDR.Item("orgstrUPC") > "" Then
+                If Not oDR.Item("orgstrUPC") Is Nothing AndAlso Not IsDBNull(oDR.Item("orgstrUPC")) AndAlso oDR.Item("orgstrUPC") > "" Then
                     sPre = "[" & oDR.Item("orgstrUPC") & "] "
                 End If
 
@@ -75,6 +75,7 @@ Public Class frmFindOrganization
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
+            lbOrganizations.SelectedIndex = -1
             Me.Close()
         Catch ex As Exception
             If ex.Source.Substring(0, 1) <> "*" Then ex.Source = "*" & TypeName(Me) & ".cmdCancel_Click"
