@@ -270,7 +270,7 @@ Partial Public Class frmPQR
                     If Not grdPQR.ActiveRow.GetType.Name.EndsWith("UltraGridGroupByRow") Then
                         Dim rUIElement As RowUIElement = grdPQR.ActiveRow.GetUIElement
                         '/ Make sure the element clicked on is an element of type RowUIElement
-                        If Not IsNothing(oUiElement) And Not IsNothing(oUiElement.GetAncestor(rUIElement.GetType)) Then
+                        If Not IsNothing(oUiElement) AndAlso Not IsNothing(oUiElement.GetAncestor(rUIElement.GetType)) Then
                             RowDoubleClick()
                         End If
                     End If
