@@ -1,5 +1,6 @@
 Imports System.Text
 Imports System.Data.SqlClient
+Imports System.Data.Common
 
 
 Public Class frmSQLInstallationLogin
@@ -151,11 +152,14 @@ Public Class frmSQLInstallationLogin
     Public Function GetOleDbConnection(ByVal sqlCNNBuilder As SqlConnectionStringBuilder) As String
         Dim strbldr As New StringBuilder
 
-        strbldr.Append("Provider=MSOLEDBSQL;data source=" + sqlCNNBuilder.DataSource + ";")
+        strbldr.Append("Provider=MSOLEDBSQL;")
+        DbConnectionStringBuilder.AppendKeyValuePair(strbldr, "data source", sqlCNNBuilder.DataSource)
+        strbldr.Append(";")
 
         If Not sqlCNNBuilder.IntegratedSecurity Then
             strbldr.Append("initial catalog=master;persist security info=False;")
-            strbldr.Append("user id=" + sqlCNNBuilder.UserID + ";password=" + sqlCNNBuilder.Password)
+            DbConnectionStringBuilder.AppendKeyValuePair(strbldr, "user id", sqlCNNBuilder.UserID)
+            DbConnectionStringBuilder.AppendKeyValuePair(strbldr, "password", sqlCNNBuilder.Password)
         Else
             strbldr.Append("initial catalog=master;Integrated Security=SSPI;")
         End If
