@@ -41,6 +41,8 @@ Module modData
                 ex.Source = "*modData.DataSQL " & sSQL
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
 
@@ -69,6 +71,8 @@ Module modData
                 ex.Source = "*modData.ExecSQL"
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
     End Sub
@@ -99,6 +103,8 @@ Module modData
                 ex.Source = "*modData.Insert_PERMS_Doc_Type"
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
 
@@ -128,6 +134,8 @@ Module modData
                 ex.Source = "*modData.Delete_Document_Queue"
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
 
@@ -163,6 +171,8 @@ Module modData
                 ex.Source = "*modData.Save_Document_Queue"
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
 
@@ -193,6 +203,8 @@ Module modData
                 ex.Source = "*modData.ExecSQL"
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
     End Sub
@@ -220,6 +232,8 @@ Module modData
                 ex.Source = "*modData.ExecSQL"
             End If
             Throw ex
+        Finally
+            If oCnn IsNot Nothing Then oCnn.Close()
 
         End Try
     End Sub
@@ -255,6 +269,7 @@ Module modData
             ' The exception is still rethrown after this assignment, so the value only matters on
             ' a normal return.
             ExecSqlScalar = response
+            If oCnn IsNot Nothing Then oCnn.Close()
         End Try
 
     End Function
