@@ -21,6 +21,9 @@ Partial Public Class rptCMSPQREnlisted
 
         'DATE FORMAT TO YYYYMMDD
 
+        Me.txtSSN.Text = ""
+        Me.txtLocalData.Text = ""
+
         If Not IsDBNull(Me.Fields("sidstrSSN_SM").Value) Then Me.txtSSN.Text = Left(Me.Fields("sidstrSSN_SM").Value, 3) _
                 & "-" & Mid(Me.Fields("sidstrSSN_SM").Value, 4, 2) & "-" & Right(Me.Fields("sidstrSSN_SM").Value, 4)
 
