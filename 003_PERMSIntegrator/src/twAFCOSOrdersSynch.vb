@@ -242,37 +242,44 @@ Public Class twAFCOSOrdersSynch
 
                         twLog.NewTraceLogEntry("Converted file ," & selTableExportTempFolderDirectory & ordFileExt)
 
-                        If lIsFilePDF = True Then
+                        Try
+                            If lIsFilePDF = True Then
 
-                            Dim objhtmlLoadOptions As New Aspose.Pdf.HtmlLoadOptions()
-                            ' The source is read fully into memory and loaded as HTML, so no
-                            ' handle stays open on it.
-                            Dim objPDFDocument As New Aspose.Pdf.Document(New IO.MemoryStream(IO.File.ReadAllBytes(fileName)), objhtmlLoadOptions)
-                            Dim lPageNumber As Integer = 1
-                            Dim lPageDeleteList As New List(Of Integer)
-                            For Each pageItem As Aspose.Pdf.Page In objPDFDocument.Pages
-                                ' And binds tighter than Or. A page is dropped when it has no
-                                ' contents, annotations and images, or when it has no extractable
-                                ' text, so image-only pages are dropped too.
-                                If pageItem.Contents.Count = 0 And pageItem.Annotations.Count = 0 And pageItem.Resources.Images.Count = 0 Or PdfPageHasNoText(pageItem) Then
-                                    lPageDeleteList.Add(lPageNumber)
+                                Dim objhtmlLoadOptions As New Aspose.Pdf.HtmlLoadOptions()
+                                ' The source is read fully into memory and loaded as HTML, so no
+                                ' handle stays open on it.
+                                Dim objPDFDocument As New Aspose.Pdf.Document(New IO.MemoryStream(IO.File.ReadAllBytes(fileName)), objhtmlLoadOptions)
+                                Dim lPageNumber As Integer = 1
+                                Dim lPageDeleteList As New List(Of Integer)
+                                For Each pageItem As Aspose.Pdf.Page In objPDFDocument.Pages
+                                    ' A page without images is dropped when it has no contents and
+                                    ' annotations, or when it has no extractable text, so image-only
+                                    ' pages are kept.
+                                    If pageItem.Resources.Images.Count = 0 And (pageItem.Contents.Count = 0 And pageItem.Annotations.Count = 0 Or PdfPageHasNoText(pageItem)) Then
+                                        lPageDeleteList.Add(lPageNumber)
+                                    End If
+                                    lPageNumber += 1
+                                Next
+                                ' The 1-based page numbers are collected first and deleted together,
+                                ' so the numbering does not shift mid-loop.
+                                If lPageDeleteList.Count > 0 Then
+                                    objPDFDocument.Pages.Delete(lPageDeleteList.ToArray())
                                 End If
-                                lPageNumber += 1
-                            Next
-                            ' The 1-based page numbers are collected first and deleted together,
-                            ' so the numbering does not shift mid-loop.
-                            If lPageDeleteList.Count > 0 Then
-                                objPDFDocument.Pages.Delete(lPageDeleteList.ToArray())
+                                objPDFDocument.Save(selTableExportTempFolderDirectory & ordFileExt)
+                                If lDocumentSkip = False Then
+                                    ' The stored bytes are read from the saved PDF, so they exclude
+                                    ' the dropped pages. The Save must come first.
+                                    oAFCOSOrder.ExportLog_Insert(strSID2, strGrade, sDocType, dEffectiveDate, Environment.UserName, Date.Now(), shortName, soldierID, ORIFileName, IO.File.ReadAllBytes(selTableExportTempFolderDirectory & ordFileExt))
+                                Else
+                                    oAFCOSOrder.ExportLog_UPDATE(li64SoldierOrderID, strSID2, strGrade, sDocType, dEffectiveDate, Environment.UserName, Date.Now(), shortName, soldierID, ORIFileName, IO.File.ReadAllBytes(selTableExportTempFolderDirectory & ordFileExt))
+                                End If
                             End If
-                            objPDFDocument.Save(selTableExportTempFolderDirectory & ordFileExt)
-                            If lDocumentSkip = False Then
-                                ' The stored bytes are read from the saved PDF, so they exclude
-                                ' the dropped pages. The Save must come first.
-                                oAFCOSOrder.ExportLog_Insert(strSID2, strGrade, sDocType, dEffectiveDate, Environment.UserName, Date.Now(), shortName, soldierID, ORIFileName, IO.File.ReadAllBytes(selTableExportTempFolderDirectory & ordFileExt))
-                            Else
-                                oAFCOSOrder.ExportLog_UPDATE(li64SoldierOrderID, strSID2, strGrade, sDocType, dEffectiveDate, Environment.UserName, Date.Now(), shortName, soldierID, ORIFileName, IO.File.ReadAllBytes(selTableExportTempFolderDirectory & ordFileExt))
-                            End If
-                        End If
+                        Catch ex As Exception
+                            twLog.NewErrorLog(ex)
+                            notaImportButSave = True
+                            numOrders = numOrders + 1
+                            Continue For
+                        End Try
 
                         twLog.NewTraceLogEntry("File conversion complete." & selTableExportTempFolderDirectory & ordFileExt)
 
@@ -445,10 +452,14 @@ Public Class twAFCOSOrdersSynch
             Dim oDS As New DataSet
             If IO.File.Exists(xmlFileName) And IO.File.Exists(xslFileName) Then
                 Dim srReadXSD As New IO.StreamReader(xslFileName)
+                srReadXSD.Close()
                 srReadXSD = New IO.StreamReader(xmlFileName)
                 With srReadXSD
-                    oDS.ReadXml(srReadXSD)
-                    .Close()
+                    Try
+                        oDS.ReadXml(srReadXSD)
+                    Finally
+                        .Close()
+                    End Try
                 End With
             End If
 
