@@ -32,7 +32,7 @@ Public Class twAscentCapture
 
             oNode = oDoc.CreateNode(System.Xml.XmlNodeType.Element, "", name, "")
 
-            If Not IsNothing(value) Then oNode.Value = value
+            If Not IsNothing(value) Then oNode.InnerText = value
 
             CreateNode = oNode
         Catch ex As Exception
