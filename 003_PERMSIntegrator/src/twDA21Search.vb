@@ -53,13 +53,18 @@ Public Class twDA21Search
                     ' Unlike the RYE range, these bounds are checked and converted. Text that
                     ' cannot be parsed raises an "Invalid date" error before any clause is added.
                     If IsDate(sStartDate) = False Then Err.Raise(vbObjectError, , "Invalid date: " & sStartDate & "!")
-                    ' The converted date is written back as text in the current culture's date
+                    ' The converted date is written back as text in a culture-independent date
                     ' format.
-                    AddClause("D.DateModified >= '" & CDate(Trim(sStartDate)) & "' ")
+                    AddClause("D.DateModified >= '" & CDate(Trim(sStartDate)).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' ")
                 End If
                 If Len(Trim(sEndDate)) > 0 Then
                     If IsDate(sEndDate) = False Then Err.Raise(vbObjectError, , "Invalid date: " & sEndDate & "!")
-                    AddClause("D.DateModified <= '" & CDate(Trim(sEndDate)) & "' ")
+                    Dim dEnd As Date = CDate(Trim(sEndDate))
+                    If dEnd.TimeOfDay = TimeSpan.Zero Then
+                        AddClause("D.DateModified < '" & dEnd.AddDays(1).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' ")
+                    Else
+                        AddClause("D.DateModified <= '" & dEnd.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' ")
+                    End If
                 End If
             End If
 
