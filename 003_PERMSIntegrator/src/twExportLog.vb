@@ -249,7 +249,7 @@ Public Class twExportLog
 			oDt = modData.DataSQL(ExportLogConnection, sSQL, CommandType.Text).Tables(0)
 		Catch ex As Exception
 			If ex.Source.Substring(0, 1) <> "*" Then ex.Source = "*" & TypeName(Me) & ".ExportLog_Select"
-
+			Throw ex
 		Finally
 			Get_ImagePath = oDt
 		End Try
@@ -257,9 +257,9 @@ Public Class twExportLog
 	Public Function Retrieve_Img(byteImg As Byte()) As Bitmap
 		Dim fullSizeImg As Image = Nothing
 		Dim g As System.Drawing.Graphics = Nothing
+		Dim ms As System.IO.MemoryStream = Nothing
 		Dim img As Bitmap = Nothing
 		Try
-			Dim ms As System.IO.MemoryStream
 			ms = New System.IO.MemoryStream(byteImg)
 
 			fullSizeImg = Image.FromStream(ms)
@@ -278,6 +278,9 @@ Public Class twExportLog
 
 		Catch ex As Exception
 		Finally
+			If g IsNot Nothing Then g.Dispose()
+			If fullSizeImg IsNot Nothing Then fullSizeImg.Dispose()
+			If ms IsNot Nothing Then ms.Dispose()
 			Retrieve_Img = img
 		End Try
 
