@@ -152,7 +152,7 @@ Public Class twGlobalExportLog
                                             sPath = AFCOS_TiffImagePath(sBatchName, iImageSeq)
                                             If sPath <> String.Empty Then
                                                 sfullpath = sXMLImportDir & "\" & sPath
-                                                oTWExportLog.ExportLog_Insert(Trim(xrow.Cells("SSN").Text.Replace("-", "")), CType(xrow.Cells("DocType").Text, Date), CStr(CType(AFCOS_EffectiveDate, Date)), CType(System.Environment.UserName, Date), CStr(Now), CType(xrow.Cells("Name").Value, Byte()), Nothing, Trim(xrow.Cells("AdditionalKey").Text.Replace("-", "")), sfullpath, "", "", "")
+                                                oTWExportLog.ExportLog_Insert(xrow.Cells("DocType").Text, CType(AFCOS_EffectiveDate, Date), System.Environment.UserName, Now, CStr(xrow.Cells("Name").Value), Nothing, Nothing, Trim(xrow.Cells("AdditionalKey").Text.Replace("-", "")), sfullpath, "", "", "")
                                             End If
 
                                             ' Incremented even when no path is found, so iImageSeq
@@ -160,7 +160,7 @@ Public Class twGlobalExportLog
                                             ' "<batch>.xml".
                                             iImageSeq = iImageSeq + 1
                                         Else
-                                            oTWExportLog.ExportLog_Insert(Trim(xrow.Cells("SSN").Text.Replace("-", "")), CType(xrow.Cells("DocType").Text, Date), CStr(CType(AFCOS_EffectiveDate, Date)), CType(System.Environment.UserName, Date), CStr(Now), CType(xrow.Cells("Name").Value, Byte()), Nothing, Trim(xrow.Cells("AdditionalKey").Text.Replace("-", "")), "", "", "", "")
+                                            oTWExportLog.ExportLog_Insert(xrow.Cells("DocType").Text, CType(AFCOS_EffectiveDate, Date), System.Environment.UserName, Now, CStr(xrow.Cells("Name").Value), Nothing, Nothing, Trim(xrow.Cells("AdditionalKey").Text.Replace("-", "")), "", "", "", "")
                                         End If
 
                                     End If
