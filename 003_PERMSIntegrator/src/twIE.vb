@@ -18,7 +18,9 @@ Public Class twIE
             If Not IsNothing(key) Then
                 ' A missing value falls back to the "" default, and a missing key also returns "",
                 ' so callers never get Nothing.
-                Return key.GetValue(REG_IE_PRINTER_VALUE, "").ToString()
+                Dim sValue As String = key.GetValue(REG_IE_PRINTER_VALUE, "").ToString()
+                key.Close()
+                Return sValue
             Else
                 Return ""
             End If
@@ -38,6 +40,7 @@ Public Class twIE
             ' so the write works on a profile that has never printed.
             key = Registry.CurrentUser.CreateSubKey(REG_IE_PRINTER_PATH)
             key.SetValue(REG_IE_PRINTER_VALUE, sPrinterName)
+            key.Close()
         Catch ex As Exception
             If ex.Source.Substring(0, 1) <> "*" Then
                 ex.Source = "*twIE.IESetDefaultPrinter"
@@ -52,7 +55,9 @@ Public Class twIE
             Dim key As Microsoft.Win32.RegistryKey
             key = Registry.CurrentUser.OpenSubKey(REG_IE_PRINTER_PATH)
             If Not IsNothing(key) Then
-                Return key.GetValue(REG_IE_PRINTING_HEADER, "").ToString()
+                Dim sValue As String = key.GetValue(REG_IE_PRINTING_HEADER, "").ToString()
+                key.Close()
+                Return sValue
             Else
                 Return ""
             End If
@@ -85,8 +90,10 @@ Public Class twIE
             If Not IsNothing(key) Then
                 ' Just need to make sure this key is not zero
                 If CDbl(key.GetValue("margin_left", 0)) > 0 Then
+                    key.Close()
                     Return True
                 Else
+                    key.Close()
                     Return False
                 End If
             Else
@@ -123,7 +130,9 @@ Public Class twIE
             Dim key As Microsoft.Win32.RegistryKey
             key = Registry.CurrentUser.OpenSubKey(REG_IE_PRINTER_PATH)
             If Not IsNothing(key) Then
-                Return key.GetValue(REG_IE_PRINTING_FOOTER, "").ToString()
+                Dim sValue As String = key.GetValue(REG_IE_PRINTING_FOOTER, "").ToString()
+                key.Close()
+                Return sValue
             Else
                 Return ""
             End If
@@ -141,6 +150,7 @@ Public Class twIE
 
             key = Registry.CurrentUser.CreateSubKey(REG_IE_PRINTER_PATH)
             key.SetValue(REG_IE_PRINTING_FOOTER, sFooter)
+            key.Close()
         Catch ex As Exception
             If ex.Source.Substring(0, 1) <> "*" Then
                 ex.Source = "*twIE.IESetPrinterPageFooter"
