@@ -19,6 +19,7 @@ Public Class twImgx
                 iNumPages = ImageNumberPages(filename)
 
                 sourceBitmap.Save(memStream, ImageFormat.Tiff)
+                memStream.Position = 0
                 Dim tiffImage As Image = Image.FromStream(memStream)
                 Dim codecInfo As ImageCodecInfo = GetEncoderInfo("image/tiff")
                 Dim encoderParams As EncoderParameters = New EncoderParameters(2)
@@ -46,6 +47,7 @@ Public Class twImgx
                     sourceBitmap.Save(memStream, ImageFormat.Tiff)
 
                     tiffImage.SaveAdd(pageBitmap, encoderParams)
+                    pageBitmap.Dispose()
                 Next
 
                 ' Flush closes the multi-frame file. It must follow the last SaveAdd and come
@@ -54,6 +56,7 @@ Public Class twImgx
                 encoderParams = New EncoderParameters(1)
                 encoderParams.Param(0) = flushParam
                 tiffImage.SaveAdd(encoderParams)
+                tiffImage.Dispose()
 
                 ' Receives the highest page index, which the called method treats as an inclusive
                 ' upper bound.
