@@ -128,7 +128,7 @@ Public Class twLog
             End If
 
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
 
     End Function
@@ -153,7 +153,7 @@ Public Class twLog
             End If
 
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
 
     End Function
