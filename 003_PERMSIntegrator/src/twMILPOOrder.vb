@@ -280,7 +280,9 @@ Public Class twMILPOOrder
         Try
             Dim oDS As New DataSet
             Dim oRows As DataRow()
-            Dim lID As Long = Me.GetAmPARTypes(orderID).Rows(0).Item("optPARTypeGroupID") 'gets the par type for the AM order
+            Dim dtAmTypes As DataTable = Me.GetAmPARTypes(orderID)
+            If dtAmTypes Is Nothing Then Return ""
+            Dim lID As Long = dtAmTypes.Rows(0).Item("optPARTypeGroupID") 'gets the par type for the AM order
             Dim xmlFile As String = Application.StartupPath & "\amtypemap.xml"
 
             oDS.ReadXml(xmlFile, XmlReadMode.Auto)
