@@ -274,7 +274,7 @@ Public Class twMILPOOrderRCAS8
 
             ds = DataSQL(sCN, sSQL)
             If ds.Tables(0).Rows.Count > 0 Then
-                Return ds.Tables(0).Rows(0)("AmendmentDocType")
+                Return ds.Tables(0).Rows(0)("AmendmentDocType").ToString
             Else
                 Return "" 'do not have types built yut
             End If
