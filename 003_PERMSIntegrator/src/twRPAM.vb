@@ -78,8 +78,10 @@ Public Class twRPAM
         Catch ex As Exception
             CheckWriteAccess = False
         Finally
-            TempFile.Dispose()
-            TempFile.Close()
+            If TempFile IsNot Nothing Then
+                TempFile.Dispose()
+                TempFile.Close()
+            End If
         End Try
 
     End Function
@@ -102,6 +104,8 @@ Public Class twRPAM
         End Try
     End Function
     Public Function ProcessFile(ByVal filename As String) As XmlNode
+        Dim sr As StreamReader = Nothing
+        Dim ss As StreamWriter = Nothing
         Try
             Dim sRTF As String
             Dim Writing As Integer
@@ -121,8 +125,8 @@ Public Class twRPAM
             sFolder = twGlobal.PERMSTempWorkingFolder & "\RPAM\"
             sTrimedfile = "NGB_" & count & ".rtf"
 
-            Dim sr As New StreamReader(New FileStream(filename, FileMode.Open))
-            Dim ss As New StreamWriter(New FileStream(sFolder & sTrimedfile, FileMode.OpenOrCreate))
+            sr = New StreamReader(New FileStream(filename, FileMode.Open))
+            ss = New StreamWriter(New FileStream(sFolder & sTrimedfile, FileMode.OpenOrCreate))
             sPre = ""
             While True
                 sRTF = sr.ReadLine
@@ -168,6 +172,10 @@ Public Class twRPAM
 
                         Do
                             sRTF = sr.ReadLine
+                            If sRTF Is Nothing Then
+                                ss.Write(sWriting)
+                                Exit While
+                            End If
                             If sRTF.ToUpper.IndexOf("DATE PREPARED:") > 0 Then
                                 sName = StripFromRTF(sRTF, 0, sRTF.ToUpper.IndexOf("DATE PREPARED") - 1)
                                 sName = sName.Remove(0, 4)
@@ -250,7 +258,7 @@ Public Class twRPAM
 
             ss.Close()
             sr.Close()
-            If Writing = 1 Then
+            If Writing = 1 OrElse sTempName = "" Then
                 File.Delete(sFolder & sTrimedfile)
             Else
                 File.Move(sFolder & sTrimedfile, sFolder & sOutputFile)
@@ -267,6 +275,9 @@ Public Class twRPAM
             End If
 
             HandleEx(ex, Erl)
+        Finally
+            If ss IsNot Nothing Then ss.Close()
+            If sr IsNot Nothing Then sr.Close()
         End Try
     End Function
 
@@ -282,6 +293,7 @@ Public Class twRPAM
 
         rtb.Rtf = sRtfFileContent
         sPlainText = rtb.Text
+        rtb.Dispose()
 
         Dim enc As System.Text.Encoding = System.Text.Encoding.UTF8
         Dim bytes As Byte()
@@ -488,6 +500,7 @@ Public Class twRPAM
 
             Dim rtb As RichTextBox
             rtb = New RichTextBox
+            rtb.Dispose()
 
             Dim sRtfFileContent As String
             sRtfFileContent = System.IO.File.ReadAllText(filename)
@@ -508,7 +521,7 @@ Public Class twRPAM
             Dim ms As New IO.MemoryStream
             ms.Write(bytes, 0, bytes.Length)
             ms.Position = 0
-            Dim sr As New StreamReader(ms, System.Text.Encoding.Default)
+            Dim sr As New StreamReader(ms, enc)
 
             While True
 
