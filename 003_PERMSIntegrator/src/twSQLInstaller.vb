@@ -71,7 +71,7 @@ Public Class twSQLInstaller
       sSQL.Append("IF Not Exists(SELECT 1 FROM master.dbo.sysdatabases WHERE (name = '")
       sSQL.Append(Replace(sDBName, "'", "''"))
       sSQL.Append("'))BEGIN ")
-      sSQL.Append("CREATE DATABASE PERMSIntegrator ")
+      sSQL.Append("CREATE DATABASE [" & Replace(sDBName, "]", "]]") & "] ")
       sSQL.Append("END")
 
       Dim oCommand As New OleDbCommand(sSQL.ToString, moConnection)
@@ -190,7 +190,7 @@ Public Class twSQLInstaller
                ' Go command found so execute SQL in progress
                SQLCommand = New OleDbCommand(lbSQL.ToString(), moConnection, oTrans)
                SQLCommand.CommandTimeout = 600
-               RaiseEvent Progress(lCharCount, lFileLen, sMessage)
+               RaiseEvent Progress(Math.Min(lCharCount, lFileLen), lFileLen, sMessage)
                Try
                   SQLCommand.ExecuteNonQuery()
                Catch ex As Exception
@@ -200,6 +200,17 @@ Public Class twSQLInstaller
             End If
             sLine = oTextReaderSQL.ReadLine()
          End While
+         ' Execute any SQL remaining after the last "GO" line
+         If lbSQL.ToString().Trim().Length > 0 Then
+            SQLCommand = New OleDbCommand(lbSQL.ToString(), moConnection, oTrans)
+            SQLCommand.CommandTimeout = 600
+            RaiseEvent Progress(Math.Min(lCharCount, lFileLen), lFileLen, sMessage)
+            Try
+               SQLCommand.ExecuteNonQuery()
+            Catch ex As Exception
+               Throw New Exception("Error executing SQL in " & sScript & "!" & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "SQL: " & vbCrLf & lbSQL.ToString())
+            End Try
+         End If
       Catch ex As Exception
          oTrans.Rollback()
          If (ex.Message.IndexOf("Error executing SQL") = -1) Then
@@ -207,6 +218,8 @@ Public Class twSQLInstaller
          Else
             Throw ex
          End If
+      Finally
+         oTextReaderSQL.Close()
       End Try
       Try
          oTrans.Commit()
