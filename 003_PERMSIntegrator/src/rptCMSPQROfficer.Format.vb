@@ -13,6 +13,9 @@ Partial Public Class rptCMSPQROfficer
     End Sub
 
     Private Sub Details_Format(sender As Object, e As EventArgs) Handles Details.Format
+        txtSSN.Text = ""
+        txtLocalData.Text = ""
+
         ' Each block skips DBNull first, so the later string comparisons never see a DBNull value.
         If IsDBNull(Fields("sidstrSSN_SM").Value) <> True Then
             If Fields("sidstrSSN_SM").Value > "" Then
