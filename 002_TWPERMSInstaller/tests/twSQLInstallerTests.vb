@@ -58,6 +58,27 @@ Public Class twSQLInstallerTests
         Assert.True(oInstaller.RequiresUpdate())
     End Sub
 
+    <Fact>
+    Public Sub ScriptWithLFLinesAndNoGoAfterItsLastBatchRunsWhole()
+        Dim sFolder As String = Path.Combine(moServer.Folder, "SQL")
+        Dim colPast As New List(Of String)
+
+        Directory.CreateDirectory(sFolder)
+        File.Copy(Path.Combine(ScratchServer.SQLFolder, "DBUpdates.xml"), Path.Combine(sFolder, "DBUpdates.xml"))
+        File.WriteAllText(Path.Combine(sFolder, "001.sql"), File.ReadAllText(Path.Combine(ScratchServer.SQLFolder, "001.sql")).Replace(vbCrLf, vbLf))
+        Dim s002 As String = File.ReadAllText(Path.Combine(ScratchServer.SQLFolder, "002.sql")).Replace(vbCrLf, vbLf)
+        File.WriteAllText(Path.Combine(sFolder, "002.sql"), s002.Substring(0, s002.LastIndexOf("GO")))
+        Call New twSQLInstaller(sFolder, "DBUpdates.xml", moServer.Connection("master")).CreateDatabase("Scratch")
+        Dim oInstaller As New twSQLInstaller(sFolder, "DBUpdates.xml", moServer.Connection("Scratch"))
+        ' Each line counts two characters of line end, so one-character ends would count past the file's size.
+        AddHandler oInstaller.Progress, Sub(lCurrent, lTotal, sMessage) If lCurrent > lTotal Then colPast.Add(lCurrent & "/" & lTotal & " " & sMessage)
+
+        Assert.True(oInstaller.RunScripts())
+
+        Assert.Equal(2L, oInstaller.CurrentDBLevel())
+        Assert.Empty(colPast)
+    End Sub
+
     ''' <summary>
     ''' An installer on the new empty database Scratch.
     ''' </summary>
