@@ -74,6 +74,10 @@ Public Class DatabaseTests
             Assert.Equal(New Byte() {1, 2, 3}, oFiles("TempFile"))
             Assert.Equal("<Document />", oFiles("XMLIndexData"))
 
+            ' A document with no effective date (the Date default) is logged with none.
+            oExportLog.ExportLog_Insert("NGB 23", Nothing, "tester", #3/4/2011#, "DOE JOHN", Nothing, Guid.NewGuid)
+            Assert.Equal({""}, Column(oExportLog.ExportLog_Select("Soldier_Name = 'DOE JOHN'"), "Effective_Date"))
+
             Dim oError As Exception = Assert.ThrowsAny(Of Exception)(Function() DataSQL(sCN(), "SELECT Missing FROM export_log"))
             Assert.Equal("*modData.DataSQL SELECT Missing FROM export_log", oError.Source)
         End Using

@@ -64,6 +64,17 @@ Public Class MILPOOrdersTests
                                                                          End Sub))
                 Assert.Equal("Promotion", ofrmOrders.txtOrderType.Text)
                 Assert.Equal({"045-012", "047-003"}, Find(ofrmOrders))
+
+                ' A search selects its first unit: Select takes it, Cancel takes none.
+                For Each oCase In {New With {.Button = "Select", .UPC = "W1AA01"}, New With {.Button = "Cancel", .UPC = ""}}
+                    Assert.Equal({"frmFindOrganization"}, TestProgram.Answering(Sub() ofrmOrders.cmdFindOrganization.PerformClick(),
+                                                                                Sub(oForm)
+                                                                                    CType(oForm, frmFindOrganization).txtOrgName.Text = "HHC"
+                                                                                    CType(oForm, frmFindOrganization).cmdFind.PerformClick()
+                                                                                    TestProgram.Click(oForm, oCase.Button)
+                                                                                End Sub))
+                    Assert.Equal(oCase.UPC, ofrmOrders.txtUPC.Text)
+                Next
                 ofrmOrders.Close()
             Next
         End Using
