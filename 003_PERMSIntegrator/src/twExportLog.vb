@@ -104,9 +104,9 @@ Public Class twExportLog
             sSql.Append("INSERT INTO [PERMSIntegrator].[dbo].[export_log]")
             sSql.Append("(Doc_Type, Effective_Date, User_Name, Export_Date, Soldier_Name,AdditionalKey,TiffImageName,XMLBatchFileName,XMLIndexData,PersonnelID) ")
             sSql.Append("VALUES('" & SqlLiteralText(Doc_type) & "',")
-            sSql.Append(IIf(IsNothing(Eff_Date), "NULL", "'" & Eff_Date & "'"))
+            sSql.Append(IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"))
             sSql.Append(",'" & SqlLiteralText(sUserName) & "'")
-            sSql.Append(",'" & Export_Date & "'")
+            sSql.Append(",'" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
             sSql.Append(",'" & DblQuote & "'")
             sSql.Append(",'" & SqlLiteralText(AdditionalKey) & "'")
             sSql.Append(",'" & SqlLiteralText(TiffImageName) & "'")
@@ -148,9 +148,9 @@ Public Class twExportLog
 			sSQL = "INSERT INTO [PERMSIntegrator].[dbo].[export_log](" & _
 			   " SSN, Doc_Type, Effective_Date, User_Name, Export_Date, Soldier_Name,AdditionalKey,TiffImageName,XMLBatchFileName,XMLIndexData) " & _
 				"VALUES('" & SqlLiteralText(sSSN) & "','" & SqlLiteralText(Doc_type) & "'," & _
-				IIf(IsNothing(Eff_Date), "NULL", "'" & Eff_Date & "'") & ",'" &
+				IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'") & ",'" &
 				SqlLiteralText(sUserName) & "','" &
-				Export_Date & "','" &
+				Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "','" &
 				DblQuote & "','" &
 				SqlLiteralText(AdditionalKey) & "','" &
 				SqlLiteralText(TiffImageName) & "','" &
@@ -249,7 +249,7 @@ Public Class twExportLog
 			oDt = modData.DataSQL(ExportLogConnection, sSQL, CommandType.Text).Tables(0)
 		Catch ex As Exception
 			If ex.Source.Substring(0, 1) <> "*" Then ex.Source = "*" & TypeName(Me) & ".ExportLog_Select"
-
+			Throw ex
 		Finally
 			Get_ImagePath = oDt
 		End Try
@@ -257,9 +257,9 @@ Public Class twExportLog
 	Public Function Retrieve_Img(byteImg As Byte()) As Bitmap
 		Dim fullSizeImg As Image = Nothing
 		Dim g As System.Drawing.Graphics = Nothing
+		Dim ms As System.IO.MemoryStream = Nothing
 		Dim img As Bitmap = Nothing
 		Try
-			Dim ms As System.IO.MemoryStream
 			ms = New System.IO.MemoryStream(byteImg)
 
 			fullSizeImg = Image.FromStream(ms)
@@ -278,6 +278,9 @@ Public Class twExportLog
 
 		Catch ex As Exception
 		Finally
+			If g IsNot Nothing Then g.Dispose()
+			If fullSizeImg IsNot Nothing Then fullSizeImg.Dispose()
+			If ms IsNot Nothing Then ms.Dispose()
 			Retrieve_Img = img
 		End Try
 
