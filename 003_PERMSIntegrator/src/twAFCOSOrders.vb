@@ -250,10 +250,9 @@ Public Class twAFCOSOrders
                     End If
                 Next
             End If
-            '*** Fix for no effective date on some of the documents TFS1649/CR1137
+            '*** Fix for no effective date on some of the documents
             sEffDate = IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
             '*************************************************************************************
-            '*** Main Issue fixed here: TFS477/CR889
             If Not Doc_type = "null" Then
                 sSQL = " INSERT INTO [PERMSIntegrator].[dbo].[AFCOSOrders](Order_No, Rank, [Doc_Type],[Effective_Date],[User_name],[Export_Date],[Soldier_Name],[PersonnelID],[FileName]) " & _
                        " VALUES ( '" & Replace(Order_No, "'", "''") & "', '" & Replace(Rank, "'", "''") & "', '" & Replace(Doc_type, "'", "''") & "', " & sEffDate & ",'" & Replace(sUserName, "'", "''") & "','" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', '" & sSoldierName & "', '" & PersonnelID.ToString & "', '" & Replace(sFileName, "'", "''") & "') " & _
@@ -300,11 +299,10 @@ Public Class twAFCOSOrders
                     End If
                 Next
             End If
-            '*** Fix for no effective date on some of the documents TFS1649/CR1137
+            '*** Fix for no effective date on some of the documents
             sEffDate = IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
             '(<Date | Null>, Export_Date = <Export Date>, User_name = <User>, PersonnelID = <Guid Personnel ID>)
             '*************************************************************************************
-            '*** Main Issue fixed here: TFS477/CR889
             '************************************************************************************************************************
             If Not Doc_type = "null" Then
                 sSQL = " UPDATE [PERMSIntegrator].[dbo].[AFCOSOrders] " & _

@@ -27,7 +27,6 @@ Public Class twCMSSearch
     Public Sub AddSSN(ByVal sSSN As String)
         Try
             If Len(Trim(sSSN)) > 0 Then
-                'TFS 1836
                 AddClause("P.SSN = '" & Replace(Replace(Trim(sSSN), "-", ""), "'", "''") & "'")
             End If
 

@@ -21,7 +21,6 @@ Public Class twDA21Search
     Public Sub AddSSN(ByVal sSSN As String)
         Try
             If Len(Trim(sSSN)) > 0 Then
-                'TFS 1836
                 AddClause("SSN = '" & Replace(Replace(Trim(sSSN), "-", ""), "'", "''") & "'")
             End If
 

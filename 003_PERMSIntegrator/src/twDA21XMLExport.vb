@@ -71,7 +71,6 @@ Public Class twDA21XMLExport
             'create document type index field
             moIndexFieldNode = oXMLDoc.CreateNode("IndexField", Nothing)
             oXMLDoc.AddAttribute(moIndexFieldNode, "Name", "Document Name")
-            'TFS 7511
             oXMLDoc.AddAttribute(moIndexFieldNode, "Value", GetValue(enConfigKey.DA21_DOC_TYPE, False))
             'add index field to index fields node
             oXMLDoc.AddNode(moIndexFieldsNode, moIndexFieldNode)
