@@ -70,6 +70,12 @@ Module modGeneral
     Public Function FormatMilitaryDate(ByVal dDate As Date) As String
         Return dDate.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture)
     End Function
+    ''' <summary>
+    ''' Dates written into SQL text: yyyy-MM-ddTHH:mm:ss, which SQL Server reads alike in every language.
+    ''' </summary>
+    Public Function FormatSqlDate(ByVal dDate As Date) As String
+        Return dDate.ToString("yyyy-MM-dd'T'HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+    End Function
 
     ''' <summary>
     ''' True when export_log holds the document already: same type, soldier, effective day and key.

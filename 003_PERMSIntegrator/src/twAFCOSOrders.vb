@@ -251,15 +251,15 @@ Public Class twAFCOSOrders
                 Next
             End If
             '*** Fix for no effective date on some of the documents
-            sEffDate = IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
+            sEffDate = IIf(Eff_Date = Date.MinValue, "NULL", "'" & FormatSqlDate(Eff_Date) & "'")
             '*************************************************************************************
             If Not Doc_type = "null" Then
                 sSQL = " INSERT INTO [PERMSIntegrator].[dbo].[AFCOSOrders](Order_No, Rank, [Doc_Type],[Effective_Date],[User_name],[Export_Date],[Soldier_Name],[PersonnelID],[FileName]) " & _
-                       " VALUES ( '" & Replace(Order_No, "'", "''") & "', '" & Replace(Rank, "'", "''") & "', '" & Replace(Doc_type, "'", "''") & "', " & sEffDate & ",'" & Replace(sUserName, "'", "''") & "','" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', '" & sSoldierName & "', '" & PersonnelID.ToString & "', '" & Replace(sFileName, "'", "''") & "') " & _
+                       " VALUES ( '" & Replace(Order_No, "'", "''") & "', '" & Replace(Rank, "'", "''") & "', '" & Replace(Doc_type, "'", "''") & "', " & sEffDate & ",'" & Replace(sUserName, "'", "''") & "','" & FormatSqlDate(Export_Date) & "', '" & sSoldierName & "', '" & PersonnelID.ToString & "', '" & Replace(sFileName, "'", "''") & "') " & _
                        " SELECT ID FROM [PERMSIntegrator].[dbo].[AFCOSOrders] Where ID = @@IDENTITY "
             Else
                 sSQL = " INSERT INTO [PERMSIntegrator].[dbo].[AFCOSOrders](Order_No, Rank, [Doc_Type],[Effective_Date],[User_name],[Export_Date],[Soldier_Name],[PersonnelID],[FileName]) " & _
-                       " VALUES ( '" & Replace(Order_No, "'", "''") & "', '" & Replace(Rank, "'", "''") & "', NULL, " & sEffDate & ",'" & Replace(sUserName, "'", "''") & "','" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', '" & sSoldierName & "', '" & PersonnelID.ToString & "', '" & Replace(sFileName, "'", "''") & "') " & _
+                       " VALUES ( '" & Replace(Order_No, "'", "''") & "', '" & Replace(Rank, "'", "''") & "', NULL, " & sEffDate & ",'" & Replace(sUserName, "'", "''") & "','" & FormatSqlDate(Export_Date) & "', '" & sSoldierName & "', '" & PersonnelID.ToString & "', '" & Replace(sFileName, "'", "''") & "') " & _
                        " SELECT ID FROM [PERMSIntegrator].[dbo].[AFCOSOrders] Where ID = @@IDENTITY "
             End If
             '
@@ -300,17 +300,17 @@ Public Class twAFCOSOrders
                 Next
             End If
             '*** Fix for no effective date on some of the documents
-            sEffDate = IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
+            sEffDate = IIf(Eff_Date = Date.MinValue, "NULL", "'" & FormatSqlDate(Eff_Date) & "'")
             '(<Date | Null>, Export_Date = <Export Date>, User_name = <User>, PersonnelID = <Guid Personnel ID>)
             '*************************************************************************************
             '************************************************************************************************************************
             If Not Doc_type = "null" Then
                 sSQL = " UPDATE [PERMSIntegrator].[dbo].[AFCOSOrders] " & _
-                                             " SET Order_No='" & Replace(Order_No, "'", "''") & "', Rank='" & Replace(Rank, "'", "''") & "', Doc_Type = '" & Replace(Doc_type, "'", "''") & "', Effective_Date =" & sEffDate & ", User_name= '" & Replace(sUserName, "'", "''") & "', Export_Date='" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', Soldier_Name='" & sSoldierName & "', PersonnelID='" & PersonnelID.ToString & "', FileName='" & Replace(sFileName, "'", "''") & "' " & _
+                                             " SET Order_No='" & Replace(Order_No, "'", "''") & "', Rank='" & Replace(Rank, "'", "''") & "', Doc_Type = '" & Replace(Doc_type, "'", "''") & "', Effective_Date =" & sEffDate & ", User_name= '" & Replace(sUserName, "'", "''") & "', Export_Date='" & FormatSqlDate(Export_Date) & "', Soldier_Name='" & sSoldierName & "', PersonnelID='" & PersonnelID.ToString & "', FileName='" & Replace(sFileName, "'", "''") & "' " & _
                                              " WHERE ID= " & ID
             Else
                 sSQL = " UPDATE [PERMSIntegrator].[dbo].[AFCOSOrders] " & _
-                                             " SET Order_No='" & Replace(Order_No, "'", "''") & "', Rank='" & Replace(Rank, "'", "''") & "', Doc_Type = NULL, Effective_Date =" & sEffDate & ", User_name= '" & Replace(sUserName, "'", "''") & "', Export_Date='" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', Soldier_Name='" & sSoldierName & "', PersonnelID='" & PersonnelID.ToString & "', FileName='" & Replace(sFileName, "'", "''") & "' " & _
+                                             " SET Order_No='" & Replace(Order_No, "'", "''") & "', Rank='" & Replace(Rank, "'", "''") & "', Doc_Type = NULL, Effective_Date =" & sEffDate & ", User_name= '" & Replace(sUserName, "'", "''") & "', Export_Date='" & FormatSqlDate(Export_Date) & "', Soldier_Name='" & sSoldierName & "', PersonnelID='" & PersonnelID.ToString & "', FileName='" & Replace(sFileName, "'", "''") & "' " & _
                                              " WHERE ID= " & ID
             End If
 

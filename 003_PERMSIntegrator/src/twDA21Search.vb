@@ -54,15 +54,15 @@ Public Class twDA21Search
                     If IsDate(sStartDate) = False Then Err.Raise(vbObjectError, , "Invalid date: " & sStartDate & "!")
                     ' The converted date is written back as text in a culture-independent date
                     ' format.
-                    AddClause("D.DateModified >= '" & CDate(Trim(sStartDate)).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' ")
+                    AddClause("D.DateModified >= '" & FormatSqlDate(CDate(Trim(sStartDate))) & "' ")
                 End If
                 If Len(Trim(sEndDate)) > 0 Then
                     If IsDate(sEndDate) = False Then Err.Raise(vbObjectError, , "Invalid date: " & sEndDate & "!")
                     Dim dEnd As Date = CDate(Trim(sEndDate))
                     If dEnd.TimeOfDay = TimeSpan.Zero Then
-                        AddClause("D.DateModified < '" & dEnd.AddDays(1).ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' ")
+                        AddClause("D.DateModified < '" & FormatSqlDate(dEnd.AddDays(1)) & "' ")
                     Else
-                        AddClause("D.DateModified <= '" & dEnd.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' ")
+                        AddClause("D.DateModified <= '" & FormatSqlDate(dEnd) & "' ")
                     End If
                 End If
             End If

@@ -104,9 +104,9 @@ Public Class twExportLog
             sSql.Append("INSERT INTO [PERMSIntegrator].[dbo].[export_log]")
             sSql.Append("(Doc_Type, Effective_Date, User_Name, Export_Date, Soldier_Name,AdditionalKey,TiffImageName,XMLBatchFileName,XMLIndexData,PersonnelID) ")
             sSql.Append("VALUES('" & SqlLiteralText(Doc_type) & "',")
-            sSql.Append(IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"))
+            sSql.Append(IIf(Eff_Date = Date.MinValue, "NULL", "'" & FormatSqlDate(Eff_Date) & "'"))
             sSql.Append(",'" & SqlLiteralText(sUserName) & "'")
-            sSql.Append(",'" & Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'")
+            sSql.Append(",'" & FormatSqlDate(Export_Date) & "'")
             sSql.Append(",'" & DblQuote & "'")
             sSql.Append(",'" & SqlLiteralText(AdditionalKey) & "'")
             sSql.Append(",'" & SqlLiteralText(TiffImageName) & "'")
@@ -148,9 +148,9 @@ Public Class twExportLog
 			sSQL = "INSERT INTO [PERMSIntegrator].[dbo].[export_log](" & _
 			   " SSN, Doc_Type, Effective_Date, User_Name, Export_Date, Soldier_Name,AdditionalKey,TiffImageName,XMLBatchFileName,XMLIndexData) " & _
 				"VALUES('" & SqlLiteralText(sSSN) & "','" & SqlLiteralText(Doc_type) & "'," & _
-				IIf(Eff_Date = Date.MinValue, "NULL", "'" & Eff_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'") & ",'" &
+				IIf(Eff_Date = Date.MinValue, "NULL", "'" & FormatSqlDate(Eff_Date) & "'") & ",'" &
 				SqlLiteralText(sUserName) & "','" &
-				Export_Date.ToString("yyyy-MM-dd'T'HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "','" &
+				FormatSqlDate(Export_Date) & "','" &
 				DblQuote & "','" &
 				SqlLiteralText(AdditionalKey) & "','" &
 				SqlLiteralText(TiffImageName) & "','" &
