@@ -34,7 +34,6 @@ Module modData
             ' Fill adds one DataTable for each result set, so callers read Tables(0) for a
             ' single-query command.
             oAdp.Fill(oDS)
-            oCnn.Close()
 
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
@@ -64,7 +63,6 @@ Module modData
 
             oCmd.ExecuteNonQuery()
 
-            oCnn.Close()
 
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
@@ -97,7 +95,6 @@ Module modData
             oCmd.CommandType = CommandType.StoredProcedure
             oCmd.ExecuteNonQuery()
 
-            oCnn.Close()
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
                 ex.Source = "*modData.Insert_PERMS_Doc_Type"
@@ -128,7 +125,6 @@ Module modData
             oCmd.CommandType = CommandType.StoredProcedure
             oCmd.ExecuteNonQuery()
 
-            oCnn.Close()
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
                 ex.Source = "*modData.Delete_Document_Queue"
@@ -165,7 +161,6 @@ Module modData
                 oCmd.ExecuteNonQuery()
             End If
 
-            oCnn.Close()
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
                 ex.Source = "*modData.Save_Document_Queue"
@@ -196,7 +191,6 @@ Module modData
 
             oCmd.ExecuteNonQuery()
 
-            oCnn.Close()
 
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
@@ -225,7 +219,6 @@ Module modData
 
             oCmd.ExecuteNonQuery()
 
-            oCnn.Close()
 
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
@@ -258,7 +251,6 @@ Module modData
             ' This returns the first column of the first row. With Option Strict Off, an empty
             ' result (Nothing) becomes 0 on conversion to Integer.
             response = oCmd.ExecuteScalar
-            oCnn.Close()
 
         Catch ex As Exception
             If Not ex.Source.Substring(0, 1) = "*" Then
