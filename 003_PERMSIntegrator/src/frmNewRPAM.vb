@@ -54,14 +54,14 @@ Public Class frmNewRPAM
                 ' Comparing against Nothing therefore drops that bound. Both bounds are inclusive,
                 ' and the time of day is discarded by the yyyy-MM-dd format.
                 If StartDate <> Nothing Then
-                    AddClause("to_char(SR." & sDateField & ",'YYYY-MM-DD') >= to_date('" & StartDate.ToString("yyyy-MM-dd").Trim & "', 'YYYY-MM-DD')")
+                    AddClause("to_char(SR." & sDateField & ",'YYYY-MM-DD') >= '" & StartDate.ToString("yyyy-MM-dd").Trim & "'")
                 End If
             Else
                 Err.Raise(vbObjectError, , "Invalid date!")
             End If
             If IsDate(EndDate) Then
                 If EndDate <> Nothing Then
-                    AddClause("to_char(SR." & sDateField & ",'YYYY-MM-DD') <= to_date('" & EndDate.ToString("yyyy-MM-dd").Trim & "', 'YYYY-MM-DD')")
+                    AddClause("to_char(SR." & sDateField & ",'YYYY-MM-DD') <= '" & EndDate.ToString("yyyy-MM-dd").Trim & "'")
                 End If
             Else
                 Err.Raise(vbObjectError, , "Invalid date!")
@@ -412,6 +412,7 @@ Public Class frmNewRPAM
 
                     ' Per-row values are reset so nothing from the previous row carries over.
                     sXMLData = ""
+                    bIsDateInvalid = False
                     sSoldier = ""
                     sEffectiveDate = ""
                     sDocBaseName = ""

@@ -141,7 +141,7 @@ Public Class frmSoldier_Data
     End Sub
 
     Private Sub cmbSoldier_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles cmbSoldier.SelectionChanged
-        Dim S As String = cmbSoldier.SelectedItem.DataValue.ToString
+        Dim S As String = SSN
 
         If SSN.Length > 5 Then
             ' Substring(5, 4) takes zero-based characters 5 to 8. For a nine-character value like

@@ -105,11 +105,11 @@ Public Class twAFCOSOrders
             If VB.Len(VB.Trim(sStartDate)) > 0 Or VB.Len(VB.Trim(sEndDate)) > 0 Then
                 If VB.Len(VB.Trim(sStartDate)) > 0 Then
                     If Not IsDate(sStartDate) Then Err.Raise(vbObjectError, , "Invalid date: " & sStartDate & "!")
-                    AddClause("Effective_Date >= '" & CDate(VB.Trim(sStartDate)) & "' ")
+                    AddClause("Effective_Date >= '" & FormatSqlDate(CDate(VB.Trim(sStartDate))) & "' ")
                 End If
                 If VB.Len(VB.Trim(sEndDate)) > 0 Then
                     If Not IsDate(sEndDate) Then Err.Raise(vbObjectError, , "Invalid date: " & sEndDate & "!")
-                    AddClause("Effective_Date <= '" & CDate(VB.Trim(sEndDate)) & "' ")
+                    AddClause("Effective_Date <= '" & FormatSqlDate(CDate(VB.Trim(sEndDate))) & "' ")
                 End If
             End If
         Catch ex As System.Exception

@@ -136,12 +136,12 @@ Public Class twBatchesLog
             If Len(Trim(sStartDate)) > 0 Or Len(Trim(sEndDate)) > 0 Then
                 If Len(Trim(sStartDate)) > 0 Then
                     If Not IsDate(sStartDate) Then Err.Raise(-2147221504, Description:="Invalid date: " & sStartDate & "!")
-                    sClause = "DateCreated >= '" & CDate(Trim(sStartDate)) & "' "
+                    sClause = "DateCreated >= '" & FormatSqlDate(CDate(Trim(sStartDate))) & "' "
                     AddClause(sClause)
                 End If
                 If Len(Trim(sEndDate)) > 0 Then
                     If Not IsDate(sEndDate) Then Err.Raise(-2147221504, Description:="Invalid date: " & sEndDate & "!")
-                    sClause = "DateCreated <= '" & CDate(Trim(sEndDate)) & "' "
+                    sClause = "DateCreated <= '" & FormatSqlDate(CDate(Trim(sEndDate))) & "' "
                     AddClause(sClause)
                 End If
             End If

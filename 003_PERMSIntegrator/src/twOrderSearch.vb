@@ -92,15 +92,14 @@ Public Class twOrderSearch
                     If Not IsDate(sStartDate) Then
                         Err.Raise(vbObjectError, Nothing, "Invalid date: " & sStartDate & "!")
                     End If
-                    ' The trimmed text goes into the literal as typed, so the database parses the
-                    ' date format.
-                    AddClause("oldatPublishingDate >= '" & Trim(sStartDate) & "'")
+                    ' The date is written in a form the database reads the same in any culture.
+                    AddClause("oldatPublishingDate >= '" & FormatSqlDate(CDate(Trim(sStartDate))) & "'")
                 End If
                 If Len(Trim(sEndDate)) > 0 Then
                     If Not IsDate(sEndDate) Then
                         Err.Raise(vbObjectError, Nothing, "Invalid date: " & sEndDate & "!")
                     End If
-                    AddClause("oldatPublishingDate <= '" & Trim(sEndDate) & "'")
+                    AddClause("oldatPublishingDate <= '" & FormatSqlDate(CDate(Trim(sEndDate))) & "'")
                 End If
             End If
         Catch ex As Exception

@@ -94,16 +94,16 @@ Public Class twProcessQueueSearch
                     If Not IsDate(sStartDate) Then _
                         Err.Raise(vbObjectError, , "Invalid date: " & sStartDate & "!")
 
-                    ' The parsed date is turned back into text using the current culture's date
-                    ' format.
-                    AddClause("EffectiveDate >= '" & CDate(Trim(sStartDate)) & "' ")
+                    ' The parsed date is written in a form the database reads the same in any
+                    ' culture.
+                    AddClause("EffectiveDate >= '" & FormatSqlDate(CDate(Trim(sStartDate))) & "' ")
                 End If
 
                 If Len(Trim(sEndDate)) > 0 Then
                     If Not IsDate(sEndDate) Then _
                         Err.Raise(vbObjectError, , "Invalid date: " & sEndDate & "!")
 
-                    AddClause("EffectiveDate <= '" & CDate(Trim(sEndDate)) & "' ")
+                    AddClause("EffectiveDate <= '" & FormatSqlDate(CDate(Trim(sEndDate))) & "' ")
                 End If
 
             End If

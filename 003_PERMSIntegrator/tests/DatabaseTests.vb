@@ -118,7 +118,7 @@ Public Class DatabaseTests
 
     ''' <summary>
     ''' RPAM Find (SelectRPAMDtReportRunDt and SelectReportContent) on RCAS, directly and through the
-    ''' linked server RCASDBOR, the folder beside the server's.
+    ''' linked server RCASDBOR, the folder beside the server's. A date range of the report's own day lists it.
     ''' </summary>
     <Fact>
     Public Sub RPAMFind_ListsTheAnnualReportsTheFiltersMatch_WithTheirLastExport_DirectOrLinked()
@@ -144,8 +144,10 @@ Public Class DatabaseTests
                 Dim ofrmRPAM As New frmNewRPAM
                 ofrmRPAM.Show()
                 ofrmRPAM.txtSoldierName.Text = "doe"
-                ofrmRPAM.dtStartRange.Value = #1/1/2011#
+                ofrmRPAM.dtStartRange.Value = #3/1/2011#
                 ofrmRPAM.dtStartRange.Checked = True
+                ofrmRPAM.dtEndRange.Value = #3/1/2011#
+                ofrmRPAM.dtEndRange.Checked = True
                 ofrmRPAM.txtUPC.Text = "W1AA01"
                 ofrmRPAM.ckboxIncludeSubordinates.Checked = False
 
